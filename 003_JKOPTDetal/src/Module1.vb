@@ -311,12 +311,11 @@ Module Module1
     Function Oblicz_Wydawana_Ilosc(ByVal _TwrID As Integer) As Double
         Dim _Dostepne_GR1 As Double = 0
         For Each Wiersz As DataGridViewRow In Form1.DGV_Pozycje_WZ1.Rows
-            ' Matching is against _Rows_TWR(0), so it must already point at the goods being added.
-            If Wiersz.Cells("DGV_Pozycje_WZ1_id").Value = _Rows_TWR(0).Item("twr_twrId") Then _Dostepne_GR1 += Wiersz.Cells("DGV_Pozycje_WZ1_Ilosc").Value
+            If Wiersz.Cells("DGV_Pozycje_WZ1_id").Value = _TwrID Then _Dostepne_GR1 += Wiersz.Cells("DGV_Pozycje_WZ1_Ilosc").Value
         Next
         Dim _Dostepne_GR2 As Double = 0
         For Each Wiersz As DataGridViewRow In Form1.DGV_Pozycje_WZ2.Rows
-            If Wiersz.Cells("DGV_Pozycje_WZ2_id").Value = _Rows_TWR(0).Item("twr_twrId") Then _Dostepne_GR2 += Wiersz.Cells("DGV_Pozycje_WZ2_Ilosc").Value
+            If Wiersz.Cells("DGV_Pozycje_WZ2_id").Value = _TwrID Then _Dostepne_GR2 += Wiersz.Cells("DGV_Pozycje_WZ2_Ilosc").Value
         Next
         Return _Dostepne_GR1 + _Dostepne_GR2
 
@@ -424,10 +423,9 @@ Module Module1
         Next
 
         ' This is one subquery per goods item for the customer in Tag(1), so goods must be
-        ' reloaded when the customer changes. With TypRabatu 0 the gross price is multiplied by
-        ' RabatCena/100. Otherwise RabatCena is a price, raised by the VAT rate when typcenynb =
-        ' 1.
-        Dim cena_Brutto_po_rabacie As String = " (select top(1) case when RabatCena<>0 then case when TypRabatu = 0 then round(CAST(ROUND(CASE WHEN TwC_Typ = 1 THEN CDN.TwrCeny.TwC_Wartosc * (1 + (twr_stawka / 100)) ELSE CDN.TwrCeny.TwC_Wartosc END, 2) AS decimal(12, 2)) * (RabatCena/100),2) else case when typcenynb =1 then ROUND(RabatCena * (1+ twr_stawka / 100),2) else RabatCena end end else CAST(ROUND(CASE WHEN TwC_Typ = 1 THEN CDN.TwrCeny.TwC_Wartosc * (1 + (twr_stawka / 100)) ELSE CDN.TwrCeny.TwC_Wartosc END, 2) AS decimal(12, 2)) end as CenaPoRabacie from  CDN.fnObliczRabat(1, " & Form1.Label_KNT_Nazwa.Tag(1) & ", Twr_TwrID)) "
+        ' reloaded when the customer changes. With TypRabatu 0 RabatCena is a percent off the gross
+        ' price. Otherwise RabatCena is a price, raised by the VAT rate when typcenynb = 1.
+        Dim cena_Brutto_po_rabacie As String = " (select top(1) case when RabatCena<>0 then case when TypRabatu = 0 then round(CAST(ROUND(CASE WHEN TwC_Typ = 1 THEN CDN.TwrCeny.TwC_Wartosc * (1 + (twr_stawka / 100)) ELSE CDN.TwrCeny.TwC_Wartosc END, 2) AS decimal(12, 2)) * (1 - RabatCena/100),2) else case when typcenynb =1 then ROUND(RabatCena * (1+ twr_stawka / 100),2) else RabatCena end end else CAST(ROUND(CASE WHEN TwC_Typ = 1 THEN CDN.TwrCeny.TwC_Wartosc * (1 + (twr_stawka / 100)) ELSE CDN.TwrCeny.TwC_Wartosc END, 2) AS decimal(12, 2)) end as CenaPoRabacie from  CDN.fnObliczRabat(1, " & Form1.Label_KNT_Nazwa.Tag(1) & ", Twr_TwrID)) "
 
 
         ' The inner join with the price filter drops goods that lack price number _NrCeny. TwC_Typ

@@ -68,9 +68,39 @@ Namespace My.Resources
         '''<summary>
         '''  Wyszukuje zlokalizowany zasób typu System.Drawing.Bitmap.
         '''</summary>
+        Friend ReadOnly Property Czerwony() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Czerwony", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Wyszukuje zlokalizowany zasób typu System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property Grad_niebieski_Jasny2() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Grad_niebieski_Jasny2", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Wyszukuje zlokalizowany zasób typu System.Drawing.Bitmap.
+        '''</summary>
         Friend ReadOnly Property KASA() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("KASA", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Wyszukuje zlokalizowany zasób typu System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property KONFIGURACJA_16x16() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("KONFIGURACJA_16x16", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
@@ -138,9 +168,29 @@ Namespace My.Resources
         '''<summary>
         '''  Wyszukuje zlokalizowany zasób typu System.Drawing.Bitmap.
         '''</summary>
+        Friend ReadOnly Property Szary() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Szary", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Wyszukuje zlokalizowany zasób typu System.Drawing.Bitmap.
+        '''</summary>
         Friend ReadOnly Property ZASOBY() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("ZASOBY", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Wyszukuje zlokalizowany zasób typu System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property Zielony() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Zielony", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
