@@ -191,6 +191,9 @@ Partial Public Class Form1
         ' Cancelling the login ends the whole application at once through End.
         If New_Form_Logowanie.ShowDialog = Windows.Forms.DialogResult.OK Then
             _Operator = New_Form_Logowanie.TextBox_Operator.Text
+            ' The administrator menus follow the new operator, as at start.
+            TSMI_Operatorzy.Visible = Logowanie_ParamT_6.Trim.ToUpper = "TAK"
+            TSMI_Konfiguracja.Visible = Logowanie_ParamT_6.Trim.ToUpper = "TAK"
         Else
             End
         End If

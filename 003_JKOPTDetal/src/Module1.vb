@@ -353,14 +353,13 @@ Module Module1
                 End If
             Else
                 DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_Rabat").Value = 0.0
-                ' Without a discount the price is taken from _Rows_TWR(0), not from the row, so
-                ' _Rows_TWR must still point at the goods in this row.
-                DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_CenaPoRabacie").Value = CDbl(Format(_Rows_TWR(0).Item("Cena_Brutto"), "### ##0.00"))
+                ' Without a discount the row keeps its own gross price.
+                DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_CenaPoRabacie").Value = DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_CenaBrutto").Value
                 DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_Wartosc").Value = Math.Round(DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_Ilosc").Value * DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_CenaPoRabacie").Value, 2)
             End If
         Else
             DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_Rabat").Value = 0.0
-            DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_CenaPoRabacie").Value = CDbl(Format(_Rows_TWR(0).Item("Cena_Brutto"), "### ##0.00"))
+            DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_CenaPoRabacie").Value = DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_CenaBrutto").Value
             DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_Wartosc").Value = Math.Round(DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_Ilosc").Value * DGV_Pozycje_WZ.Rows(_WZ_RowIndex).Cells("DGV_Pozycje_WZ" & Aktywny_WZ & "_CenaPoRabacie").Value, 2)
         End If
 
