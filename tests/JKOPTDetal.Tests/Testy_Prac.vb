@@ -5,7 +5,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Start_laduje_dane_i_szybkie_przyciski()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Assert.True(Module1._Towary.Rows.Count > 0 AndAlso Module1._Grupy.Rows.Count > 0 AndAlso Module1._Kontrahenci.Rows.Count > 0)
                     Assert.Equal("1", JK_Rejestry.Rejestr_Odczytaj("Numer ceny do wyświetlenia", False))
@@ -20,7 +20,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Skan_dodaje_towar_a_nieznany_tekst_otwiera_wybor_towaru()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("5901234000017")
                     Assert.Equal(1, F1.DGV_Pozycje_WZ1.Rows.Count)
@@ -41,7 +41,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Wybor_z_grupy_ilosc_i_jednostka()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Dim grupy As New List(Of String)
                     Odpowiedz(Sub(f)
@@ -74,7 +74,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Ilosc_cena_rabat_i_kasowanie_pozycji()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("IGLAKI_CYPRYS")
                     Odpowiedz(Wpisz("2"))
@@ -96,7 +96,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Przeniesienie_miedzy_WZ_i_zmiana_aktywnego()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("IGLAKI_TUJA")
                     Skanuj("IGLAKI_CYPRYS")
@@ -115,7 +115,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Kontrahent_wybrany_zeskanowany_i_szczegoly()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("IGLAKI_TUJA")
                     Skanuj("IGLAKI_CYPRYS")
@@ -144,7 +144,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Stany_na_magazynach_i_stan_kasy()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("IGLAKI_CYPRYS")
                     Dim magazyny As New List(Of String)
@@ -165,7 +165,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Zaplata_i_wydruk_koncza_sie_odmowa_licencji_ERP()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("IGLAKI_CYPRYS")
                     Dim reszta As String = ""
@@ -189,7 +189,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Anulowanie_paragonu_i_zmiana_operatora()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("5901234000017")
                     Odpowiedz(Komunikat(False))
@@ -212,7 +212,7 @@ Public Class Testy_Prac
 
     <Fact>
     Sub Menu_administratora_otwiera_ustawienia_i_operatorow()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Dim teksty As New List(Of String)
                     For Each m In {F1.TSMI_Konfiguracja, F1.TSMI_Operatorzy, F1.TSMI_ZmianaHasla}

@@ -6,7 +6,7 @@ Public Class Testy_Regul
 
     <Fact>
     Sub Stan_pozwala_na_jedna_sztuke_wiecej_niz_na_obu_WZ()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     For i = 1 To 4
                         F1.Button4.PerformClick()
@@ -25,7 +25,7 @@ Public Class Testy_Regul
 
     <Fact>
     Sub Rabat_procentowy_cena_stala_i_brak_rabatu()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("IGLAKI_CYPRYS")
                     For Each p In {({3, 48.6, 10.0}), ({2, 45.0, 16.67}), ({1, 54.0, 0.0})}
@@ -39,7 +39,7 @@ Public Class Testy_Regul
 
     <Fact>
     Sub Sumy_z_obu_WZ_i_przycisk_zaplaty()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("IGLAKI_CYPRYS")
                     Zdarzenie(F1, "Button_do_WZ2_Click", EventArgs.Empty)
@@ -59,7 +59,7 @@ Public Class Testy_Regul
 
     <Fact>
     Sub Poziom_1_wymaga_trybu_menadzera_i_PIN()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Odpowiedz(Zaloguj("KASJER", "kasjer"))
                     Zdarzenie(F1, "Button_Operator_Click", EventArgs.Empty)
@@ -88,7 +88,7 @@ Public Class Testy_Regul
 
     <Fact>
     Sub Zaplata_reszta_i_druga_forma_platnosci()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Dim z As New Form_Zaplac
                     z.Label_DoZaplaty.Text = "100,00"
@@ -126,7 +126,7 @@ Public Class Testy_Regul
 
     <Fact>
     Sub Dodaj_WZ_w_wersji_demo_bierze_szesc_pozycji_i_nie_zapisuje()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Dim id = Dokument_WZ(8)
                     Assert.True(id > -1)
                     Assert.Equal(6, Module_OPT.JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag").Item("TrN_TrNID=" & id).Elementy.Count)
@@ -137,7 +137,7 @@ Public Class Testy_Regul
 
     <Fact>
     Sub Drukuj_bierze_typ_i_ID_wydruku_z_ustawienia()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Dim id = Dokument_WZ(1)
                     Module_OPT.JK_OPT_Sesja.Save()
                     Const klucz = "Typ i ID wydruku WZ <0#1011>"
@@ -158,7 +158,7 @@ Public Class Testy_Regul
 
     <Fact>
     Sub Filtry_kontrahentow_i_towarow_biora_znaki_doslownie()
-        Uruchom(Sub()
+        W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Dim k As New Form_KNT
                     Dim f3 As New Form3 With {._Grupa_Startowa = -1}

@@ -1,39 +1,5 @@
-'Okna testów żyją w jednym wątku STA; okna modalne odpowiada timer z tego wątku (test nie czeka na człowieka)
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
+'Okna modalne testów odpowiada timer z wątku UI (Watek_UI); test nie czeka na człowieka
 Friend Module Okna
-
-    Private ReadOnly _Kolejka As New Concurrent.BlockingCollection(Of Action)
-    Private _Watek As Threading.Thread
-
-    'Wykonuje _Akcja w wątku UI i czeka na nią; jej wyjątek przerywa test
-    Sub W_Watku_UI(ByVal _Akcja As Action)
-        SyncLock _Kolejka
-            If _Watek Is Nothing Then
-                _Watek = New Threading.Thread(Sub()
-                                                  For Each _A As Action In _Kolejka.GetConsumingEnumerable
-                                                      _A()
-                                                  Next
-                                              End Sub) With {.IsBackground = True}
-                _Watek.SetApartmentState(Threading.ApartmentState.STA)
-                _Watek.Start()
-            End If
-        End SyncLock
-        Dim _Blad As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
-        Using _Gotowe As New Threading.ManualResetEventSlim
-            _Kolejka.Add(Sub()
-                             Try
-                                 _Akcja()
-                             Catch ex As Exception
-                                 _Blad = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
-                             Finally
-                                 _Gotowe.Set()
-                             End Try
-                         End Sub)
-            Assert.True(_Gotowe.Wait(TimeSpan.FromMinutes(2)), "wątek UI")
-        End Using
-        If _Blad IsNot Nothing Then _Blad.Throw()
-    End Sub
 
     'Wykonuje _Pokaz, które otwiera okno modalne; każdy krok dostaje w kolejnym takcie timera najnowsze widoczne okno modalne.
     'Okno, które zostaje otwarte po ostatnim kroku, jest zamykane po ok. 10 s.
