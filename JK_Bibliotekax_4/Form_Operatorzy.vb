@@ -18,6 +18,9 @@ Friend Class Form_Operatorzy
             _Operatorzy.Columns(i).ReadOnly = False
         Next
         _Operatorzy.AcceptChanges()
+        'Nowy operator - ostatni, pusty wiersz tabeli (wiersz nowego rekordu siatki powiązanej z tabelą zamyka okno pod Mono)
+        _Operatorzy.Rows.Add()
+        DGV_Operatorzy.AllowUserToAddRows = False
         DGV_Operatorzy.DataSource = _Operatorzy
         DGV_Operatorzy.Columns("Operator").HeaderText = "Operator"
         DGV_Operatorzy.Columns("Nowe_Haslo").HeaderText = "Nowe hasło"
@@ -27,6 +30,11 @@ Friend Class Form_Operatorzy
                 .Width = 120
             End With
         Next
+    End Sub
+
+    'Po wpisaniu operatora w ostatnim wierszu dochodzi następny pusty
+    Private Sub DGV_Operatorzy_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV_Operatorzy.CellValueChanged
+        If e.RowIndex = _Operatorzy.Rows.Count - 1 AndAlso JK_Nothing(_Operatorzy.Rows(e.RowIndex)("Operator"), "").ToString <> "" Then _Operatorzy.Rows.Add()
     End Sub
 
     'Hasła nie są pokazywane

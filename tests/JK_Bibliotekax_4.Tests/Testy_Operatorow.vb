@@ -59,7 +59,7 @@ Public Class Testy_Operatorow
                        Using _Form As New Form_Pusta
                            _Form.TSMI_Operatorzy.Visible = True
                            _Form.TSMI_ZmianaHasla.Visible = True
-                           Operatorzy(_Form, Sub(t) t.Rows.Add("TEST", "test", "1", "0", "2", "0", "", "Nie"))
+                           Operatorzy(_Form, Sub(g) Wpisz(g, g.Rows.Count - 1, "TEST", "test", "1", "0", "2", "0", "", "Nie"))
                            Z_Odpowiedzia(Function() New Form_Logowanie().ShowDialog, Sub(f) Zaloguj(f, "TEST", "test"))
                            Assert.Equal({"1", "0", "2", "0", "", "Nie"}, {Logowanie_ParamT_1, Logowanie_ParamT_2, Logowanie_ParamT_3, Logowanie_ParamT_4, Logowanie_ParamT_5, Logowanie_ParamT_6})
 
@@ -73,21 +73,41 @@ Public Class Testy_Operatorow
                            Assert.Null(Operator_Sprawdz("TEST", "test"))
                            Assert.NotNull(Operator_Sprawdz("TEST", "nowe"))
 
-                           Operatorzy(_Form, Sub(t) t.Select("Operator = 'TEST'")(0)("ParamT_6") = "Tak")
+                           Operatorzy(_Form, Sub(g) Wpisz(g, Wiersz(g, "TEST"), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "Tak"))
                            Assert.Equal("Tak", Operator_Sprawdz("TEST", "nowe")("ParamT_6"))
-                           Operatorzy(_Form, Sub(t) t.Select("Operator = 'TEST'")(0).Delete())
+                           Operatorzy(_Form, Sub(g)
+                                                 g.Rows(Wiersz(g, "TEST")).Selected = True
+                                                 g.GetType.GetMethod("ProcessDeleteKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {Keys.Delete})
+                                             End Sub)
                            Assert.Equal(0, Tabela_Select("Operator", "JK_Operatorzy", "Operator = 'TEST'").Rows.Count)
                        End Using
                    End Sub)
     End Sub
 
-    'Okno operatorów z menu: zmiana jego tabeli i Zapisz
-    Private Sub Operatorzy(ByVal _Form As Form_Pusta, ByVal _Zmiana As Action(Of DataTable))
+    'Okno operatorów z menu: zmiana w jego siatce i Zapisz
+    Private Sub Operatorzy(ByVal _Form As Form_Pusta, ByVal _Zmiana As Action(Of DataGridView))
         Z_Odpowiedzia(Sub() _Form.TSMI_Operatorzy.PerformClick(),
                       Sub(f As Form_Operatorzy)
-                          _Zmiana(f.DGV_Operatorzy.DataSource)
+                          _Zmiana(f.DGV_Operatorzy)
                           f.Button_Zapisz.PerformClick()
                       End Sub)
     End Sub
+
+    'Jak użytkownik: w komórkach wiersza (Nothing - bez zmiany) kolejno edycja i tekst, na koniec przejście do pierwszego wiersza
+    Private Sub Wpisz(ByVal g As DataGridView, ByVal _Wiersz As Integer, ByVal ParamArray _Teksty() As String)
+        For i As Integer = 0 To _Teksty.Length - 1
+            If _Teksty(i) Is Nothing Then Continue For
+            g.CurrentCell = g(i, _Wiersz)
+            Assert.True(g.BeginEdit(True))
+            g.EditingControl.Text = _Teksty(i)
+        Next
+        g.CurrentCell = g(0, 0)
+        'bez pustych wierszy poza ostatnim (miejsce na nowego operatora)
+        Assert.True(g.Rows.Cast(Of DataGridViewRow).Take(g.Rows.Count - 1).All(Function(w) JK_Nothing(w.Cells(0).Value, "").ToString <> ""))
+    End Sub
+
+    Private Function Wiersz(ByVal g As DataGridView, ByVal _Operator As String) As Integer
+        Return g.Rows.Cast(Of DataGridViewRow).First(Function(w) JK_Nothing(w.Cells(0).Value, "").ToString = _Operator).Index
+    End Function
 
 End Class
