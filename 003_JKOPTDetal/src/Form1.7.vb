@@ -125,6 +125,9 @@ Partial Class Form1 'Form_Pusta
                     e.Handled = True
                     Button_Zmien_WZ.PerformClick()
                 End If
+            Case Keys.F12 'Zapłata
+                e.Handled = True
+                Button_Zaplac.PerformClick()
             Case Else
                 ' Arrow keys move through the active note while focus stays in the search field.
                 ' Down past the last row of WZ1, or Up past the first row of WZ2, switches notes.

@@ -175,7 +175,7 @@ Public Class Testy_Prac
                                   reszta = z.Label_Reszta.Text
                                   z.Button_Zapisz.PerformClick()
                               End Sub)
-                    F1.Button_Zaplac.PerformClick()
+                    Klawisz(Keys.F12)
                     Assert.Equal("46,00", reszta)
                     Assert.Contains("HASPError", Status())
                     Assert.Equal(-1, Module_OPT.WZ1_ID)
