@@ -34,7 +34,7 @@ Friend Class Form_Operatorzy
 
     'Po wpisaniu operatora w ostatnim wierszu dochodzi następny pusty
     Private Sub DGV_Operatorzy_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV_Operatorzy.CellValueChanged
-        If e.RowIndex = _Operatorzy.Rows.Count - 1 AndAlso JK_Nothing(_Operatorzy.Rows(e.RowIndex)("Operator"), "").ToString <> "" Then _Operatorzy.Rows.Add()
+        If e.RowIndex = DGV_Operatorzy.Rows.Count - 1 AndAlso JK_Nothing(DGV_Operatorzy("Operator", e.RowIndex).Value, "").ToString <> "" Then _Operatorzy.Rows.Add()
     End Sub
 
     'Hasła nie są pokazywane

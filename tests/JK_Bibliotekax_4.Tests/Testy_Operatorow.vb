@@ -51,11 +51,11 @@ Public Class Testy_Operatorow
                    End Sub)
     End Sub
 
-    'Menu Operatorzy: dodanie operatora z hasłem i parametrami, zmiana parametru, usunięcie; menu Zmiana hasła: nowe hasło zalogowanego
+    'Menu Operatorzy: dodanie operatora z hasłem i parametrami, zmiana parametru, usunięcie i dodanie następnego; menu Zmiana hasła: nowe hasło zalogowanego
     <Fact>
     Sub Operatorzy_I_Zmiana_Hasla_Z_Menu()
         W_Watku_UI(Sub()
-                       Tabela_Wykonaj("DELETE FROM JK_Operatorzy WHERE Operator = @operator", False, "@operator", "TEST")
+                       Tabela_Wykonaj("DELETE FROM JK_Operatorzy WHERE Operator LIKE @operator", False, "@operator", "TEST%")
                        Using _Form As New Form_Pusta
                            _Form.TSMI_Operatorzy.Visible = True
                            _Form.TSMI_ZmianaHasla.Visible = True
@@ -78,8 +78,9 @@ Public Class Testy_Operatorow
                            Operatorzy(_Form, Sub(g)
                                                  g.Rows(Wiersz(g, "TEST")).Selected = True
                                                  g.GetType.GetMethod("ProcessDeleteKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {Keys.Delete})
+                                                 Wpisz(g, g.Rows.Count - 1, "TEST2")
                                              End Sub)
-                           Assert.Equal(0, Tabela_Select("Operator", "JK_Operatorzy", "Operator = 'TEST'").Rows.Count)
+                           Assert.Equal({"TEST2"}, Tabela_Select("Operator", "JK_Operatorzy", "Operator LIKE 'TEST%'").Rows.Cast(Of DataRow).Select(Function(w) w(0).ToString))
                        End Using
                    End Sub)
     End Sub
@@ -102,8 +103,9 @@ Public Class Testy_Operatorow
             g.EditingControl.Text = _Teksty(i)
         Next
         g.CurrentCell = g(0, 0)
-        'bez pustych wierszy poza ostatnim (miejsce na nowego operatora)
-        Assert.True(g.Rows.Cast(Of DataGridViewRow).Take(g.Rows.Count - 1).All(Function(w) JK_Nothing(w.Cells(0).Value, "").ToString <> ""))
+        'operator w każdym wierszu poza ostatnim, pustym (miejsce na nowego operatora)
+        Assert.Equal(Enumerable.Range(0, g.Rows.Count).Select(Function(i) i < g.Rows.Count - 1),
+                     g.Rows.Cast(Of DataGridViewRow).Select(Function(w) JK_Nothing(w.Cells(0).Value, "").ToString <> ""))
     End Sub
 
     Private Function Wiersz(ByVal g As DataGridView, ByVal _Operator As String) As Integer
