@@ -42,6 +42,8 @@ namespace JK_Wydruk_Opt.Example
             var zmienne = new ArrayList { new[] { "CDN_OPERATOR", "ADMIN" }, new object[] { "IDENTYFIKATOR", wz.ID } };
             Pokaz("JK_OPT_Drukuj (format standardowy 1011)", () => JK_DrukujOPT_Module.JK_OPT_Drukuj(sesja, true, 1011, "TrN_TrNID=" + wz.ID, zmienne));
             Pokaz("JK_OPT_Drukuj_Do_PDF (format własny 7)", () => JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(sesja, false, 7, "TrN_TrNID=" + wz.ID, "WZ.pdf", zmienne));
+            Console.WriteLine(Path.GetFullPath("WZ.pdf"));
+            Console.WriteLine(File.ReadAllText("WZ.pdf"));
 
             bool wynik = JK_DrukujOPT_Module.JK_OPT_Drukuj(sesja, true, 1011, "TrN_TrNID=999999", null);
             Console.WriteLine("== Dokument, którego nie ma: wynik " + wynik + ", okno statusu (błędów: " + Module_Form_Status.Form_Status_Bledow + "): " + Module_Form_Status._Bledy_Ostatni_Komunikat);

@@ -9,7 +9,7 @@ namespace JK_Wydruk_Opt
     public static class JK_DrukujOPT_Module
     {
         /// <summary>
-        /// Prints with a built-in or custom format. It never throws: any failure, including a null
+        /// Prints with a built-in or custom format into the PDF file _Nazwa_Pliku (device 2). It never throws: any failure, including a null
         /// filter, is written to the status window and the method returns false.
         /// </summary>
         public static bool JK_OPT_Drukuj_Do_PDF(CDNBase.AdoSessionClass JK_OPT_Sesja, bool czyWydrukStandardowy, int _Raport, string _Filtr, string _Nazwa_Pliku, ArrayList _ZmienneDynamiczne = null)
@@ -49,7 +49,8 @@ namespace JK_Wydruk_Opt
 
                 _wydr.Sortowanie = "";
                 _wydr.IloscKopii = 1;
-                _wydr.Urzadzenie = 1;
+                _wydr.Urzadzenie = 2;
+                _wydr.NazwaPliku = _Nazwa_Pliku;
 
                 // Each item must be indexable, with the name at [0] and the value at [1]. Because
                 // the dictionary is keyed by name, a repeated name keeps only the last value.
@@ -78,7 +79,7 @@ namespace JK_Wydruk_Opt
         }
 
         /// <summary>
-        /// Same steps as JK_OPT_Drukuj_Do_PDF. Errors are reported under this method's name.
+        /// Same steps as JK_OPT_Drukuj_Do_PDF, but to the printer (device 1). Errors are reported under this method's name.
         /// </summary>
         public static bool JK_OPT_Drukuj(CDNBase.AdoSessionClass JK_OPT_Sesja, bool czyWydrukStandardowy, int _Raport, string _Filtr, ArrayList _ZmienneDynamiczne = null)
         {

@@ -2,7 +2,8 @@
 // CDN.WydrFormat) and its fiscal printer, written from what 001_JKWydrukOpt and 003_JKOPTDetal
 // call. What would be printed (format source and ID, filter, documents with their elements and
 // payments, dynamic variables) or fiscalized is written as a UTF-8 text file into the folder
-// named by appSettings "ERP.Wydruki" (default: <temp>/ERP.Wydruki).
+// named by appSettings "ERP.Wydruki" (default: <temp>/ERP.Wydruki); a print to the PDF device
+// writes that text to the file it names (no PDF renderer here).
 using System;
 using System.Configuration;
 using System.IO;
@@ -36,7 +37,9 @@ namespace Optima.Common.Logic.Wydruki
         public string FiltrSQL { get; set; } = "";
         public string Sortowanie { get; set; } = "";
         public int IloscKopii { get; set; } = 1;
+        /// <summary>1: printer, 2: PDF file NazwaPliku.</summary>
         public int Urzadzenie { get; set; }
+        public string NazwaPliku { get; set; } = "";
 
         /// <summary>
         /// Loads the format ZrodloID/ID; its filter is that of the object it is started for
@@ -76,7 +79,8 @@ namespace Optima.Common.Logic.Wydruki
                     w.AppendLine(new string('-', 60));
                     Wydruk.Dokument(w, d);
                 }
-            Wydruk.Zapisz("Wydruk", w.ToString());
+            if (Urzadzenie == 2) File.WriteAllText(NazwaPliku, w.ToString(), new UTF8Encoding(false));
+            else Wydruk.Zapisz("Wydruk", w.ToString());
         }
     }
 

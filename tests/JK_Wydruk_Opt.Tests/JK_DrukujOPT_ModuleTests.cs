@@ -27,18 +27,21 @@ public class JK_DrukujOPT_ModuleTests
         return wz;
     }
 
-    // The print file the call writes into the ERP's print folder.
+    static readonly string Pdf = Path.Combine(Path.GetTempPath(), "JK_DrukujOPT_wydruk.pdf");
+
+    // The print file the call writes: into the ERP's print folder, or the PDF file it names.
     static string Wydruk(Func<bool> drukuj)
     {
         string folder = ConfigurationManager.AppSettings["ERP.Wydruki"];
         if (string.IsNullOrWhiteSpace(folder)) folder = Path.Combine(Path.GetTempPath(), "ERP.Wydruki");
         var przed = Directory.Exists(folder) ? Directory.GetFiles(folder) : new string[0];
+        File.Delete(Pdf);
         Assert.True(drukuj());
-        return File.ReadAllText(Assert.Single(Directory.GetFiles(folder).Except(przed)));
+        return File.ReadAllText(Assert.Single(Directory.GetFiles(folder).Except(przed).Concat(new[] { Pdf }.Where(File.Exists))));
     }
 
     static bool Drukuj(bool doPdf, bool standardowy, int raport, string filtr, ArrayList zmienne) => doPdf
-        ? JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(Sesja, standardowy, raport, filtr, "wydruk.pdf", zmienne)
+        ? JK_DrukujOPT_Module.JK_OPT_Drukuj_Do_PDF(Sesja, standardowy, raport, filtr, Pdf, zmienne)
         : JK_DrukujOPT_Module.JK_OPT_Drukuj(Sesja, standardowy, raport, filtr, zmienne);
 
     [Theory]
@@ -53,6 +56,7 @@ public class JK_DrukujOPT_ModuleTests
 
         string wydruk = Wydruk(() => Drukuj(doPdf, standardowy, 1011, "TrN_TrNID=" + wz.ID, zmienne));
 
+        Assert.Equal(doPdf, File.Exists(Pdf));
         Assert.Contains(format, wydruk);
         Assert.Contains("Dokument: " + wz.NumerPelny + " (ID " + wz.ID + ",", wydruk);
         Assert.Contains("1 | IGLAKI_CYPRYS | Cyprys Leylanda 80 cm | 2 | szt | 50,00", wydruk);
