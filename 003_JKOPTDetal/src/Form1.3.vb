@@ -112,18 +112,20 @@ Partial Public Class Form1
                         ' otherwise. _Nowy_ID is read back on the next line to load the new
                         ' document.
                         _Serwis_Ha_Mag.AgregujDokumenty2(306, _RecordSet, 0, IIf(_DLa_Paragonu, 305, 302), _FRM_ID, _MAG_ID, _Nowy_ID)
+                        _RecordSet.Close()
 
                         Dim _Faktura As CDNHlmn.DokumentHaMag = JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag").item("Trn_TrnID = " & _Nowy_ID)
                         ' The recipient is replaced only when Tag(1) differs from Tag(0); Tag(1)
                         ' is used as the Knt_kntid.
                         If Label_KNT_Nazwa.Tag(0) <> Label_KNT_Nazwa.Tag(1) Then _Faktura.Odbiorca = JK_OPT_Sesja.CreateObject("CDN.Kontrahenci").Item("Knt_kntid= " & Label_KNT_Nazwa.Tag(1))
                         Dim _Ile_Metod_Platnosci = 0
-                        ' Only cash changes the single-method name. With card or transfer alone
-                        ' the name stays "Przelew".
+                        ' Cash sets the name; a single other method (card or transfer alone) sets
+                        ' its own; otherwise the name stays "Przelew".
                         Dim _Jaka_Metoda As String = "Przelew"
                         If _Fke.NumericUpDown_Gotowka.Value > 0 Then _Ile_Metod_Platnosci += 1 : _Jaka_Metoda = "Gotówka"
                         If (_Fke.ComboBox_FPL1.SelectedIndex > 0) And (_Fke.NumericUpDown_Fpl1.Value > 0) Then _Ile_Metod_Platnosci += 1
                         If (_Fke.ComboBox_FPL2.SelectedIndex > 0) And (_Fke.NumericUpDown_Fpl2.Value > 0) Then _Ile_Metod_Platnosci += 1
+                        If _Ile_Metod_Platnosci = 1 And _Fke.NumericUpDown_Gotowka.Value = 0 Then _Jaka_Metoda = IIf((_Fke.ComboBox_FPL1.SelectedIndex > 0) And (_Fke.NumericUpDown_Fpl1.Value > 0), _Fke.ComboBox_FPL1.Text, _Fke.ComboBox_FPL2.Text)
 
                         ' An unknown method name is only logged, and the document keeps its
                         ' current payment form.
@@ -240,6 +242,7 @@ Partial Public Class Form1
             ' This runs whenever the dialog returned OK, even if the automatic login failed.
             Ustaw_Przyciski_Po_Tryb_Managera()
         End If
+        _Fke.Dispose()
     End Sub
 
 

@@ -76,7 +76,7 @@ Partial Public Class Form1
                         _Button.Enabled = False
                     End If
                 Else
-                    Dim _View As DataRow() = _Towary.Select("Twr_kod = '" & _Kod & "'")
+                    Dim _View As DataRow() = _Towary.Select("Twr_kod = '" & Replace(_Kod, "'", "''") & "'")
 
                     If _View.Length > 0 Then
                         _Button.AccessibleName = _View(0)("Twr_kod")

@@ -40,12 +40,13 @@ Partial Public Class Form1
                     ' Runs only after the line cells are updated, so the totals see the new value.
                     Oblicz_Wartosc()
                 Else
-                    JK_Komunikat(_Tlo.Domyslne, _Ikona.Informacja, "", "|Dla towaru " & IIf(_Pokazuj_Kod_Ean = 1, _Rows_TWR(0).Item("Twr_Kod"), _Rows_TWR(0).Item("Twr_Ean")) & "||brakuje towaru na magazynie!", "", _Button_Ikona.Brak, "", _Button_Ikona.Zamknij, True, -1, Windows.Forms.DialogResult.OK)
+                    JK_Komunikat(_Tlo.Domyslne, _Ikona.Informacja, "", "|Dla towaru " & Tab(0).Rows(Tab(0).SelectedCells(0).RowIndex).Cells("DGV_Pozycje_WZ" & _Aktywny_WZ & "_Kod").Value & "||brakuje towaru na magazynie!", "", _Button_Ikona.Brak, "", _Button_Ikona.Zamknij, True, -1, Windows.Forms.DialogResult.OK)
                 End If
             End If
         Else
-            JK_Komunikat(_Tlo.Domyslne, _Ikona.Informacja, "", "|Dla towaru " & IIf(_Pokazuj_Kod_Ean = 1, _Rows_TWR(0).Item("Twr_Kod"), _Rows_TWR(0).Item("Twr_Ean")) & "||brakuje towaru na magazynie!", "", _Button_Ikona.Brak, "", _Button_Ikona.Zamknij, True, -1, Windows.Forms.DialogResult.OK)
+            JK_Komunikat(_Tlo.Domyslne, _Ikona.Informacja, "", "|Dla towaru " & Tab(0).Rows(Tab(0).SelectedCells(0).RowIndex).Cells("DGV_Pozycje_WZ" & _Aktywny_WZ & "_Kod").Value & "||brakuje towaru na magazynie!", "", _Button_Ikona.Brak, "", _Button_Ikona.Zamknij, True, -1, Windows.Forms.DialogResult.OK)
         End If
+        Form2.Dispose()
         ' This runs on every path, so the buttons and the search-box focus are restored even after
         ' a refusal.
         Ustaw_Przyciski_Po_Tryb_Managera()
@@ -99,6 +100,7 @@ Partial Public Class Form1
             End If
 
         End If
+        Form2.Dispose()
         Ustaw_Przyciski_Po_Tryb_Managera()
         TextBox_Szukaj.SelectAll()
         TextBox_Szukaj.Select()

@@ -299,6 +299,9 @@ Partial Class Form1 'Form_Pusta
                 ' row.
                 DGV_Pozycje_WZ2.Rows(0).Selected = True
                 DGV_Pozycje_WZ2.FirstDisplayedScrollingRowIndex = DGV_Pozycje_WZ2.SelectedRows(0).Index
+            Else
+                ' An empty note fires no selection event, so its handler sets the buttons here.
+                DGV_Pozycje_WZ2_SelectionChanged(DGV_Pozycje_WZ2, EventArgs.Empty)
             End If
             ' The move button always names the other note, the one items are moved to.
             Button_przenies_do_WZ.Text = "do WZ1"
@@ -314,6 +317,8 @@ Partial Class Form1 'Form_Pusta
             If DGV_Pozycje_WZ1.RowCount > 0 Then
                 DGV_Pozycje_WZ1.Rows(DGV_Pozycje_WZ1.RowCount - 1).Selected = True
                 DGV_Pozycje_WZ1.FirstDisplayedScrollingRowIndex = DGV_Pozycje_WZ1.SelectedRows(0).Index
+            Else
+                DGV_Pozycje_WZ1_SelectionChanged(DGV_Pozycje_WZ1, EventArgs.Empty)
             End If
             Button_przenies_do_WZ.Text = "do WZ2"
             Button_przenies_do_WZ.Image = My.Resources.STRZALKA_W_DOL

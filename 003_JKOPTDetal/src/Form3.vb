@@ -330,6 +330,7 @@ Public Class Form3 : Inherits JK_Bibliotekax_4.Form_Pusta
             End If
 
         End If
+        _Form4.Dispose()
 
     End Sub
 
@@ -343,12 +344,17 @@ Public Class Form3 : Inherits JK_Bibliotekax_4.Form_Pusta
             End If
         Next
 
-        ' With one entry or none, the root is restored and the entry is kept.
+        ' With one entry, the group it was entered from is restored and the history empties; with
+        ' none, the root is restored.
         If _Grupy_Startowe.Count > 1 Then
             _Grupa_Startowa = _Grupy_Startowe(_Grupy_Startowe.Count - 1)(0)
             Button00.Text = _Grupy_Startowe(_Grupy_Startowe.Count - 2)(1)
 
             _Grupy_Startowe.RemoveAt(_Grupy_Startowe.Count - 1)
+        ElseIf _Grupy_Startowe.Count = 1 Then
+            _Grupa_Startowa = _Grupy_Startowe(0)(0)
+            Button00.Text = "Wszystkie grupy"
+            _Grupy_Startowe.Clear()
         Else
             _Grupa_Startowa = 0
             Button00.Text = "Wszystkie grupy"

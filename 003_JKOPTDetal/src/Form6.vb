@@ -41,7 +41,12 @@ Public Class Form6
             Catch oo As Exception
                 Label_Cena.Text = "domyślna"
             End Try
-            Label_FPL.Text = Tabela_WykonajPolecenie_ExecuteReader("select FPl_Nazwa from cdn.FormyPlatnosci where FPl_FPlId = " & TabelaC.Rows(0).Item("Knt_FplID"), False, 0).rows(0).item(0)
+            ' No payment form, or an ID that matches none, leaves the label blank.
+            Try
+                Label_FPL.Text = Tabela_WykonajPolecenie_ExecuteReader("select FPl_Nazwa from cdn.FormyPlatnosci where FPl_FPlId = " & TabelaC.Rows(0).Item("Knt_FplID"), False, 0).rows(0).item(0)
+            Catch oo As Exception
+                Label_FPL.Text = ""
+            End Try
             ' Example: 1234567.5 is shown as "1 234 567.50".
             Label_Przeterminowane.Text = Format(TabelaC.Rows(0).Item("Knt_LimitPrzeterKredytWartosc"), "# ### ##0.00")
             ' Example: 30 is shown as "30 dni".

@@ -74,6 +74,7 @@ Public Class Form_Zaplac
         ' payment remains.
         If ComboBox_FPL1.SelectedIndex = 0 Then
             NumericUpDown_Fpl1.Value = 0
+            ComboBox_FPL2.SelectedIndex = 0
             ComboBox_FPL2.Enabled = False
         Else
             ' This prefills what cash leaves unpaid, never below 0. For example, due 100 with cash
@@ -89,8 +90,8 @@ Public Class Form_Zaplac
         If ComboBox_FPL2.SelectedIndex = 0 Then
             NumericUpDown_Fpl2.Value = 0
         Else
-            ' This prefills the remainder after cash and method 1.
-            NumericUpDown_Fpl2.Value = CDbl(Label_DoZaplaty.Text.Replace(".", ",")) - NumericUpDown_Gotowka.Value - NumericUpDown_Fpl1.Value
+            ' This prefills the remainder after cash and method 1, never below 0.
+            NumericUpDown_Fpl2.Value = IIf(CDbl(Label_DoZaplaty.Text.Replace(".", ",")) - NumericUpDown_Gotowka.Value - NumericUpDown_Fpl1.Value < 0, 0, CDbl(Label_DoZaplaty.Text.Replace(".", ",")) - NumericUpDown_Gotowka.Value - NumericUpDown_Fpl1.Value)
         End If
         Label_Reszta.Text = Format(CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))), "######0.00")
         Button_Zapisz.Enabled = CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))) >= 0
@@ -139,6 +140,7 @@ Public Class Form_Zaplac
                 End If
             End If
         End If
+        _Form_KNT.Dispose()
 
     End Sub
 
@@ -156,6 +158,7 @@ Public Class Form_Zaplac
             Form1.Label_KNT_Nazwa.Tag = {Form1.Label_KNT_Nazwa.Tag(0), _Form_KNT._Wybrany_KNT_ID}
             TextBox_KNT_ODB.Text = _Form_KNT._Wybrany_KNT_Nazwa
         End If
+        _Form_KNT.Dispose()
     End Sub
 
 End Class

@@ -479,7 +479,9 @@ Module Module_OPT
                     _Wiersz = Form1.DGV_Pozycje_WZ1.Rows.Item(i)
                 End If
 
-                ' A row that fails is logged and skipped; the other rows are still processed.
+                ' A row that fails is logged and its element removed; the other rows are still
+                ' processed.
+                _Element = Nothing
                 Try
                     _Element = WZ.Elementy.AddNew()
 
@@ -495,6 +497,7 @@ Module Module_OPT
                     _Element.IloscJM = CType(_Wiersz.Cells.Item(IIf(_Czy_WZ_Plac, "DGV_Pozycje_WZ2_Ilosc", "DGV_Pozycje_WZ1_Ilosc")).Value.ToString.Replace(".", ","), Double)
                 Catch ex As Exception
                     oo()
+                    If Not IsNothing(_Element) Then WZ.Elementy.Delete(WZ.Elementy.Count - 1)
                     Form_Status_Dodaj_Opis("#CBłąd: " & ex.Message)
 
                 End Try
@@ -591,6 +594,7 @@ Module Module_OPT
         End Try
 
         oo()
+        Return _czy_OK
 
     End Function
 

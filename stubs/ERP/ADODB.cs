@@ -1,5 +1,6 @@
 // Stand-in for ADODB's Recordset as the ERP's session serves it (ProgId ADODB.Recordset),
-// written from what 003_JKOPTDetal calls: Open runs the query on the session's connection.
+// written from what 003_JKOPTDetal calls: Open runs the query on the session's connection,
+// Close releases its rows.
 using System;
 using System.Data;
 using System.Data.Common;
@@ -10,6 +11,7 @@ namespace ADODB
     public interface Recordset
     {
         void Open(object Source, object ActiveConnection, int CursorType = -1, int LockType = -1, int Options = -1);
+        void Close();
     }
 
     [ProgId("ADODB.Recordset")]
@@ -42,5 +44,8 @@ namespace ADODB
                 if (otworz) c.Close();
             }
         }
+
+        /// <summary>Releases the rows read by Open.</summary>
+        public void Close() => Dane = null;
     }
 }

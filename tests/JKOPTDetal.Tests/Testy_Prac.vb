@@ -51,9 +51,7 @@ Public Class Testy_Prac
                                   Next
                                   Kliknij(f3, "Button_1")
                                   f3.Button00.PerformClick()
-                                  For Each g In {"NARZEDZIA", "RECZNE"}
-                                      DirectCast(f3.FlowLayoutPanel1.Controls.Cast(Of Control).First(Function(b) b.Text = g), Button).PerformClick()
-                                  Next
+                                  DirectCast(f3.FlowLayoutPanel1.Controls.Cast(Of Control).First(Function(b) b.Text = "RECZNE"), Button).PerformClick()
                                   Wybierz_Wiersz(f3.DGV_Towary, "DGV_Towary_Kod", "NARZ_SEKATOR")
                                   f3.Button_Wybierz.PerformClick()
                               End Sub,
@@ -100,6 +98,9 @@ Public Class Testy_Prac
                     Nowy_Paragon()
                     Skanuj("IGLAKI_TUJA")
                     Skanuj("IGLAKI_CYPRYS")
+                    Klawisz(Keys.F10)
+                    Assert.False(F1.Button_Ilosc_WZ.Enabled Or F1.Button_przenies_do_WZ.Enabled)
+                    Klawisz(Keys.F10)
                     Klawisz(Keys.Up)
                     Klawisz(Keys.Down)
                     F1.Button_przenies_do_WZ.PerformClick()
@@ -135,6 +136,15 @@ Public Class Testy_Prac
                     Odpowiedz(Sub(f) nip = DirectCast(f, Form6).Label_NIP.Text)
                     Zdarzenie(F1, "Button_KNT_Szczegoly_Click", EventArgs.Empty)
                     Assert.Equal("527-100-34-09", nip)
+                    Dim fpl As String = Nothing
+                    Tabela_WykonajPolecenie_ExecuteReader("UPDATE cdn.Kontrahenci SET Knt_FplID = 99 WHERE Knt_KntID = 2")
+                    Try
+                        Odpowiedz(Sub(f) fpl = DirectCast(f, Form6).Label_FPL.Text)
+                        Zdarzenie(F1, "Button_KNT_Szczegoly_Click", EventArgs.Empty)
+                    Finally
+                        Tabela_WykonajPolecenie_ExecuteReader("UPDATE cdn.Kontrahenci SET Knt_FplID = 3 WHERE Knt_KntID = 2")
+                    End Try
+                    Assert.Equal("", fpl)
                     Odpowiedz(Komunikat(False))
                     Skanuj("5909876000037")
                     Assert.Equal(4, F1.Label_KNT_Nazwa.Tag(1))

@@ -20,6 +20,11 @@ Public Class Testy_Regul
                     Assert.False(Module1._Dodaj_Pozycje(F1.Button4, 1, ""))
                     Assert.Equal(5, F1.DGV_Pozycje_WZ1.Rows.Count + F1.DGV_Pozycje_WZ2.Rows.Count)
                     Assert.Contains("brakuje towaru", tresc(0))
+                    Skanuj("IGLAKI_TUJA")
+                    Wybierz_Wiersz(F1.DGV_Pozycje_WZ2, "DGV_Pozycje_WZ2_Kod", "IGLAKI_CYPRYS")
+                    Odpowiedz(Wpisz("99"), Komunikat(True, tresc))
+                    Klawisz(Keys.F6)
+                    Assert.Contains("Dla towaru IGLAKI_CYPRYS", tresc(1))
                 End Sub)
     End Sub
 
@@ -103,9 +108,20 @@ Public Class Testy_Regul
                         Assert.Equal("0,00", z.Label_Reszta.Text)
                         Assert.True(z.Button_Zapisz.Enabled)
                         Assert.False(z.ComboBox_FPL2.Enabled)
+                        z.NumericUpDown_Fpl1.Value = 50
+                        z.ComboBox_FPL2.SelectedIndex = 1
+                        Assert.Equal(20D, z.NumericUpDown_Fpl2.Value)
+                        z.ComboBox_FPL1.SelectedIndex = 0
+                        Assert.Equal(0D, z.NumericUpDown_Fpl2.Value)
+                        Assert.Equal("-70,00", z.Label_Reszta.Text)
+                        Assert.False(z.Button_Zapisz.Enabled)
+                        z.ComboBox_FPL1.SelectedIndex = 2
+                        z.NumericUpDown_Fpl1.Value = 50
                         z.NumericUpDown_Gotowka.Value = 150
-                        Assert.Equal("120,00", z.Label_Reszta.Text)
+                        Assert.Equal("100,00", z.Label_Reszta.Text)
                         Assert.False(z.ComboBox_FPL1.Enabled)
+                        z.ComboBox_FPL2.SelectedIndex = 2
+                        Assert.Equal(0D, z.NumericUpDown_Fpl2.Value)
                     Finally
                         z.Close()
                     End Try
@@ -132,6 +148,9 @@ Public Class Testy_Regul
                     Assert.Equal(6, Module_OPT.JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag").Item("TrN_TrNID=" & id).Elementy.Count)
                     Assert.ThrowsAny(Of Exception)(Sub() Module_OPT.JK_OPT_Login.CreateSession().CreateObject("CDN.DokumentyHaMag").Item("TrN_TrNID=" & id))
                     Assert.Contains("Wersja DEMO nie zapisuje", Status())
+                    F1.DGV_Pozycje_WZ1.Rows(0).Cells("DGV_Pozycje_WZ1_Ilosc").Value = Nothing
+                    id = Module_OPT.Dodaj_WZ(False, False, True, True)
+                    Assert.Equal(5, Module_OPT.JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag").Item("TrN_TrNID=" & id).Elementy.Count)
                 End Sub)
     End Sub
 
