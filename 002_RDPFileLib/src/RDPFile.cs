@@ -368,6 +368,10 @@ namespace RDPFileLib
             {
                 resp = res[1];
             }
+            else
+            {
+                resp = "";
+            }
 
 
             if (String.IsNullOrEmpty(resp))
@@ -405,6 +409,10 @@ namespace RDPFileLib
             if (res.Length >= 2)
             {
                 resp = res[1];
+            }
+            else
+            {
+                resp = "";
             }
 
             if (String.IsNullOrEmpty(resp))
