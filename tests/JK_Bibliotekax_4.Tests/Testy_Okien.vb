@@ -1,7 +1,7 @@
 'Okno statusu i okno komunikatu
 Public Class Testy_Okien
 
-    'Jak Form1.3 / Form1.6: #C - błąd, #P - ostrzeżenie, #Z - sukces; zamknięcie okna zeruje liczniki i ostatni błąd
+    'Jak Form1.Zaplata / Form1.Przyciski: #C - błąd, #P - ostrzeżenie, #Z - sukces; zamknięcie okna zeruje liczniki i ostatni błąd
     <Fact>
     Sub Okno_Statusu_Liczy_Bledy_I_Ostrzezenia_I_Zeruje_Je_Przy_Zamknieciu()
         W_Watku_UI(Sub()
@@ -27,7 +27,7 @@ Public Class Testy_Okien
                    End Sub)
     End Sub
 
-    'Jak Form1.7: pierwszy przycisk daje OK, drugi Cancel; '|' łamie wiersz
+    'Jak Form1.Klawisze_WZ: pierwszy przycisk daje OK, drugi Cancel; '|' łamie wiersz
     <Fact>
     Sub JK_Komunikat_Pierwszy_Przycisk_OK_Drugi_Cancel()
         W_Watku_UI(Sub()
