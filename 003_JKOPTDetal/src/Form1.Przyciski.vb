@@ -64,7 +64,7 @@ Partial Public Class Form1
         TextBox_Szukaj.Select()
     End Sub
 
-    Private Sub Button_do_WZ2_Click(sender As Object, e As EventArgs) Handles Button_przenies_do_WZ.Click
+    Private Sub Button_przenies_do_WZ_Click(sender As Object, e As EventArgs) Handles Button_przenies_do_WZ.Click
         If _Aktywny_WZ = 1 Then
             ' Cells are copied by index, so both grids must keep the same column order: id, name,
             ' quantity, gross price, discount, discounted price, value.

@@ -8,7 +8,7 @@ Public Class Form4
     ''' PerformClick does nothing on a disabled button, so these keys are ignored when stock is
     ''' zero.
     ''' </summary>
-    Private Sub Form3_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub Form4_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 If e.Control = True Then
@@ -23,7 +23,7 @@ Public Class Form4
         End Select
     End Sub
 
-    Private Sub Form3_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Form4_Load(sender As Object, e As EventArgs) Handles Me.Load
         JK_Status_Bar.Visible = False
 
         ComboBox1.Items.Clear()

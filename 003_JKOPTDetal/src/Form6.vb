@@ -9,7 +9,7 @@ Public Class Form6
     Public _KNT As Integer = 1
 
 
-    Private Sub Form5_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Form6_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is set in the designer, so these keys reach the form even while a child
         ' control has focus.
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Enter Then
@@ -17,7 +17,7 @@ Public Class Form6
         End If
 
     End Sub
-    Private Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form6_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         JK_Status_Bar.Visible = False
         ' If no row matches, every value label stays blank.
         Dim TabelaC As DataTable = Tabela_Select("*", "cdn.kontrahenci", "knt_kntid = " & _KNT, "", False, 0)

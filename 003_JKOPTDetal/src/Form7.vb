@@ -12,7 +12,7 @@ Public Class Form7
     Public _Wybrany_Towar As String = ""
 
     'wygląd okna
-    Private Sub Form3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Form7_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             ' KeyPreview lets Escape reach the form from the grid too.
             Case Keys.Escape : Button_Zamknij.PerformClick()
@@ -22,7 +22,7 @@ Public Class Form7
     ''' The caller must set _Wybrany_TowarID and _Wybrany_Towar before showing the form, since Load
     ''' reads them.
     ''' </summary>
-    Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form7_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         JK_Status_Bar.Visible = False
 
         Label_Nazwa.Text = _Wybrany_Towar

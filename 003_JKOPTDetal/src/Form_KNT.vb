@@ -6,7 +6,7 @@ Public Class Form_KNT
     Public _Wybrany_KNT_NIP As String = ""
     Public _Wybrany_KNT_Nazwa As String = ""
     Public _Szukaj_KNT As String = ""
-    Private Sub Form3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Form_KNT_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Escape
                 ' This works from any control because the form has KeyPreview set.
@@ -14,7 +14,7 @@ Public Class Form_KNT
         End Select
     End Sub
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_KNT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If _Szukaj_KNT.Trim <> "" Then
             TextBox_Szukaj.Text = _Szukaj_KNT
         End If

@@ -6,7 +6,7 @@ Imports JK_Bibliotekax_4
 ''' </summary>
 Public Class Form_Zaplac
 
-    Private Sub Form3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Form_Zaplac_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Escape
                 Button_Zamknij.PerformClick()
@@ -23,7 +23,7 @@ Public Class Form_Zaplac
         End Select
     End Sub
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Zaplac_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         JK_Status_Bar.Visible = False
 

@@ -11,7 +11,7 @@ Public Class Testy_Regul
                     For i = 1 To 4
                         F1.Button4.PerformClick()
                     Next
-                    Zdarzenie(F1, "Button_do_WZ2_Click", EventArgs.Empty)
+                    Zdarzenie(F1, "Button_przenies_do_WZ_Click", EventArgs.Empty)
                     Klawisz(Keys.F10)
                     F1.Button4.PerformClick()
                     Assert.Equal(2, F1.DGV_Pozycje_WZ2.Rows.Count)
@@ -47,7 +47,7 @@ Public Class Testy_Regul
         W_Watku_UI(Sub()
                     Nowy_Paragon()
                     Skanuj("IGLAKI_CYPRYS")
-                    Zdarzenie(F1, "Button_do_WZ2_Click", EventArgs.Empty)
+                    Zdarzenie(F1, "Button_przenies_do_WZ_Click", EventArgs.Empty)
                     Skanuj("IGLAKI_TUJA")
                     F1.DGV_Pozycje_WZ1.Rows(0).Cells("DGV_Pozycje_WZ1_Wartosc").Value = "12.5"
                     F1.DGV_Pozycje_WZ2.Rows(0).Cells("DGV_Pozycje_WZ2_Wartosc").Value = 30
