@@ -17,10 +17,10 @@ Partial Class Form1 'Form_Pusta
                 ' Line breaks are stripped before every use, so a field holding only line breaks
                 ' counts as empty.
                 If TextBox_Szukaj.Text.Replace(vbNewLine, "").Replace(vbCr, "").Replace(vbLf, "") <> "" Then
-                    Dim Return_ As Object = _Skanuj_KNT(TextBox_Szukaj.Text.Replace(vbNewLine, "").Replace(vbCr, "").Replace(vbLf, ""))
-                    ' Return_(0) True means a customer matched, and Return_(1) then holds its row.
-                    If Return_(0) = True Then
-                        Dim DRow_KNT As DataRow = Return_(1)
+                    Dim _Wynik_KNT As Object = _Skanuj_KNT(TextBox_Szukaj.Text.Replace(vbNewLine, "").Replace(vbCr, "").Replace(vbLf, ""))
+                    ' _Wynik_KNT(0) True means a customer matched, and _Wynik_KNT(1) then holds its row.
+                    If _Wynik_KNT(0) = True Then
+                        Dim DRow_KNT As DataRow = _Wynik_KNT(1)
                         ' Only a different customer updates the labels and offers a recalculation.
                         ' Rescanning the current customer changes nothing. Tag must already be an
                         ' array, because its first element is read here.

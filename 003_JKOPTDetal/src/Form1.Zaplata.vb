@@ -16,23 +16,23 @@ Partial Public Class Form1
     ''' or prints.
     ''' </summary>
     Private Sub Button_Zaplac_Click(sender As Object, e As EventArgs) Handles Button_Zaplac.Click
-        Dim _Fke As New Form_Zaplac
+        Dim _Form_Zaplac As New Form_Zaplac
         ' CDbl follows the current culture, so the dot is turned into a comma first. For example,
         ' "12.5" becomes 12,5 and is shown as "12,50".
-        _Fke.Label_DoZaplaty.Text = Format(CDbl(Label_Zaplac_Brutto.Text.Replace(".", ",")), "######0.00")
-        _Fke.TextBox_KNT.Text = IIf(Label_KNT_Nazwa.Text.Trim <> "", Label_KNT_Nazwa.Text.Trim, "Paragon")
+        _Form_Zaplac.Label_DoZaplaty.Text = Format(CDbl(Label_Zaplac_Brutto.Text.Replace(".", ",")), "######0.00")
+        _Form_Zaplac.TextBox_KNT.Text = IIf(Label_KNT_Nazwa.Text.Trim <> "", Label_KNT_Nazwa.Text.Trim, "Paragon")
         ' Tag(0) = 1 marks the receipt path. Index 0 stays blank in both lists, which is why the
         ' later tests use SelectedIndex > 0 to mean a method was chosen.
         If Label_KNT_Nazwa.Tag(0) = 1 Then
-            _Fke.ComboBox_FPL1.Items.Clear()
-            _Fke.ComboBox_FPL1.Items.AddRange({"", "Karta"})
-            _Fke.ComboBox_FPL2.Items.Clear()
-            _Fke.ComboBox_FPL2.Items.AddRange({"", "Karta"})
+            _Form_Zaplac.ComboBox_FPL1.Items.Clear()
+            _Form_Zaplac.ComboBox_FPL1.Items.AddRange({"", "Karta"})
+            _Form_Zaplac.ComboBox_FPL2.Items.Clear()
+            _Form_Zaplac.ComboBox_FPL2.Items.AddRange({"", "Karta"})
         End If
 
-        _Fke.ComboBox_FPL1.Enabled = True
+        _Form_Zaplac.ComboBox_FPL1.Enabled = True
 
-        If _Fke.ShowDialog = Windows.Forms.DialogResult.OK Then    'wystawiam wz do faktury posprzedazowej i drukuje doki
+        If _Form_Zaplac.ShowDialog = Windows.Forms.DialogResult.OK Then    'wystawiam wz do faktury posprzedazowej i drukuje doki
 
             ' This flag picks target type 305 over 302 when merging, and fiscalizing over printing
             ' afterwards.
@@ -122,10 +122,10 @@ Partial Public Class Form1
                         ' Cash sets the name; a single other method (card or transfer alone) sets
                         ' its own; otherwise the name stays "Przelew".
                         Dim _Jaka_Metoda As String = "Przelew"
-                        If _Fke.NumericUpDown_Gotowka.Value > 0 Then _Ile_Metod_Platnosci += 1 : _Jaka_Metoda = "Gotówka"
-                        If (_Fke.ComboBox_FPL1.SelectedIndex > 0) And (_Fke.NumericUpDown_Fpl1.Value > 0) Then _Ile_Metod_Platnosci += 1
-                        If (_Fke.ComboBox_FPL2.SelectedIndex > 0) And (_Fke.NumericUpDown_Fpl2.Value > 0) Then _Ile_Metod_Platnosci += 1
-                        If _Ile_Metod_Platnosci = 1 And _Fke.NumericUpDown_Gotowka.Value = 0 Then _Jaka_Metoda = IIf((_Fke.ComboBox_FPL1.SelectedIndex > 0) And (_Fke.NumericUpDown_Fpl1.Value > 0), _Fke.ComboBox_FPL1.Text, _Fke.ComboBox_FPL2.Text)
+                        If _Form_Zaplac.NumericUpDown_Gotowka.Value > 0 Then _Ile_Metod_Platnosci += 1 : _Jaka_Metoda = "Gotówka"
+                        If (_Form_Zaplac.ComboBox_FPL1.SelectedIndex > 0) And (_Form_Zaplac.NumericUpDown_Fpl1.Value > 0) Then _Ile_Metod_Platnosci += 1
+                        If (_Form_Zaplac.ComboBox_FPL2.SelectedIndex > 0) And (_Form_Zaplac.NumericUpDown_Fpl2.Value > 0) Then _Ile_Metod_Platnosci += 1
+                        If _Ile_Metod_Platnosci = 1 And _Form_Zaplac.NumericUpDown_Gotowka.Value = 0 Then _Jaka_Metoda = IIf((_Form_Zaplac.ComboBox_FPL1.SelectedIndex > 0) And (_Form_Zaplac.NumericUpDown_Fpl1.Value > 0), _Form_Zaplac.ComboBox_FPL1.Text, _Form_Zaplac.ComboBox_FPL2.Text)
 
                         ' An unknown method name is only logged, and the document keeps its
                         ' current payment form.
@@ -148,7 +148,7 @@ Partial Public Class Form1
                             Dim _ZdarzeniaKB As CDNBase.ClientCollectionClass = _Platnosc.ZdarzeniaKB
                             Dim _ZapisyKB As CDNBase.ClientCollectionClass = _Platnosc.ZapisyKB
 
-                            If _Fke.NumericUpDown_Gotowka.Value > 0 Then
+                            If _Form_Zaplac.NumericUpDown_Gotowka.Value > 0 Then
                                 Dim _Gotowka As OP_KASBOLib.ZdarzenieKBClass = _ZdarzeniaKB.AddNew
 
                                 _Gotowka.FormaPlatnosci = JK_OPT_Sesja.CreateObject("CDN.FormyPlatnosci").Item("FPl_Nazwa='Gotówka'")
@@ -157,11 +157,11 @@ Partial Public Class Form1
 
                                 Dim _Definicja_dok As Object = JK_OPT_Sesja.CreateObject("CDN.DefinicjeDokumentow").Item("DDf_Symbol='KP'")
                                 _Gotowka.DefinicjaDokumentu = _Definicja_dok
-                                _Gotowka.Kwota = _Fke.NumericUpDown_Gotowka.Value
+                                _Gotowka.Kwota = _Form_Zaplac.NumericUpDown_Gotowka.Value
                                 Dim _Gotowka_Zapis As OP_KASBOLib.ZapisKB = _ZapisyKB.AddNew
                                 _Gotowka_Zapis.Rachunek = _Rachunek
                                 _Gotowka_Zapis.DefinicjaDokumentu = _Definicja_dok
-                                _Gotowka_Zapis.Kwota = _Fke.NumericUpDown_Gotowka.Value
+                                _Gotowka_Zapis.Kwota = _Form_Zaplac.NumericUpDown_Gotowka.Value
                                 ' The counter counts down the methods still to add. An amount is
                                 ' set only while more than one remains, so the last entry added
                                 ' gets no explicit Kwota.
@@ -169,35 +169,35 @@ Partial Public Class Form1
                                 oo()
                             End If
 
-                            If (_Fke.ComboBox_FPL1.SelectedIndex > 0) And (_Fke.NumericUpDown_Fpl1.Value > 0) Then
+                            If (_Form_Zaplac.ComboBox_FPL1.SelectedIndex > 0) And (_Form_Zaplac.NumericUpDown_Fpl1.Value > 0) Then
                                 Dim _Fpl1 As OP_KASBOLib.ZdarzenieKBClass = _ZdarzeniaKB.AddNew
 
-                                _Fpl1.FormaPlatnosci = JK_OPT_Sesja.CreateObject("CDN.FormyPlatnosci").Item("FPl_Nazwa='" & _Fke.ComboBox_FPL1.Text & "'")
+                                _Fpl1.FormaPlatnosci = JK_OPT_Sesja.CreateObject("CDN.FormyPlatnosci").Item("FPl_Nazwa='" & _Form_Zaplac.ComboBox_FPL1.Text & "'")
 
                                 ' "Przelew" is booked to account PKO, any other method to KARTA.
-                                _Fpl1.Rachunek = JK_OPT_Sesja.CreateObject("CDN.Rachunki").Item("BrA_Akronim = '" & IIf(_Fke.ComboBox_FPL1.Text = "Przelew", "PKO", "KARTA") & "'")
+                                _Fpl1.Rachunek = JK_OPT_Sesja.CreateObject("CDN.Rachunki").Item("BrA_Akronim = '" & IIf(_Form_Zaplac.ComboBox_FPL1.Text = "Przelew", "PKO", "KARTA") & "'")
 
 
                                 Dim _Definicja_dok As Object = JK_OPT_Sesja.CreateObject("CDN.DefinicjeDokumentow").Item("DDf_Symbol='KP'")
                                 _Fpl1.DefinicjaDokumentu = _Definicja_dok
                                 If _Ile_Metod_Platnosci > 1 Then
-                                    _Fpl1.Kwota = _Fke.NumericUpDown_Fpl1.Value
+                                    _Fpl1.Kwota = _Form_Zaplac.NumericUpDown_Fpl1.Value
                                     _Ile_Metod_Platnosci -= 1
                                 End If
                                 oo()
                             End If
 
-                            If (_Fke.ComboBox_FPL2.SelectedIndex > 0) And (_Fke.NumericUpDown_Fpl2.Value > 0) Then
+                            If (_Form_Zaplac.ComboBox_FPL2.SelectedIndex > 0) And (_Form_Zaplac.NumericUpDown_Fpl2.Value > 0) Then
                                 Dim _Fpl2 As OP_KASBOLib.ZdarzenieKBClass = _ZdarzeniaKB.AddNew
 
-                                _Fpl2.FormaPlatnosci = JK_OPT_Sesja.CreateObject("CDN.FormyPlatnosci").Item("FPl_Nazwa='" & _Fke.ComboBox_FPL2.Text & "'")
+                                _Fpl2.FormaPlatnosci = JK_OPT_Sesja.CreateObject("CDN.FormyPlatnosci").Item("FPl_Nazwa='" & _Form_Zaplac.ComboBox_FPL2.Text & "'")
 
-                                _Fpl2.Rachunek = JK_OPT_Sesja.CreateObject("CDN.Rachunki").Item("BrA_Akronim = '" & IIf(_Fke.ComboBox_FPL2.Text = "Przelew", "PKO", "KARTA") & "'")
+                                _Fpl2.Rachunek = JK_OPT_Sesja.CreateObject("CDN.Rachunki").Item("BrA_Akronim = '" & IIf(_Form_Zaplac.ComboBox_FPL2.Text = "Przelew", "PKO", "KARTA") & "'")
 
 
                                 Dim _Definicja_dok As Object = JK_OPT_Sesja.CreateObject("CDN.DefinicjeDokumentow").Item("DDf_Symbol='KP'")
                                 _Fpl2.DefinicjaDokumentu = _Definicja_dok
-                                If _Ile_Metod_Platnosci > 1 Then _Fpl2.Kwota = _Fke.NumericUpDown_Fpl2.Value
+                                If _Ile_Metod_Platnosci > 1 Then _Fpl2.Kwota = _Form_Zaplac.NumericUpDown_Fpl2.Value
                                 oo()
                             End If
                         End If
@@ -242,7 +242,7 @@ Partial Public Class Form1
             ' This runs whenever the dialog returned OK, even if the automatic login failed.
             Ustaw_Przyciski_Po_Tryb_Managera()
         End If
-        _Fke.Dispose()
+        _Form_Zaplac.Dispose()
     End Sub
 
 

@@ -124,13 +124,13 @@ Public Class Form3 : Inherits JK_Bibliotekax_4.Form_Pusta
 
             ' Rows of type -16 under the current group become buttons. Wczytaj_DGV_Towary uses the
             ' type 16 rows to list the group's products.
-            Dim _ParentGroups() As DataRow = _Grupy.Select("(TwG_GIDTyp = -16) AND (TwG_GrOTyp = - 16) and TwG_GrONumer = " & _Grupa_Startowa)
+            Dim _Podgrupy() As DataRow = _Grupy.Select("(TwG_GIDTyp = -16) AND (TwG_GrOTyp = - 16) and TwG_GrONumer = " & _Grupa_Startowa)
 
             Dim _Limit As Integer = 0
 
 
             FlowLayoutPanel1.Visible = False
-            For Each _Row As DataRow In _ParentGroups
+            For Each _Row As DataRow In _Podgrupy
                 ' Groups marked "TAK" in GR_DETAL_POMIN get no button, ignoring case and
                 ' surrounding spaces.
                 If _Row("GR_DETAL_POMIN").ToString.Trim.ToUpper <> "TAK" Then
@@ -269,10 +269,10 @@ Public Class Form3 : Inherits JK_Bibliotekax_4.Form_Pusta
 
         DGV_Towary.AutoGenerateColumns = False
 
-        Dim _ParentGroups() As DataRow = _Grupy.Select("(TwG_GIDTyp = 16) AND (TwG_GrOTyp = - 16) and (TwG_GrONumer = " & _Grupa_Startowa & ") ")
+        Dim _Towary_Grupy() As DataRow = _Grupy.Select("(TwG_GIDTyp = 16) AND (TwG_GrOTyp = - 16) and (TwG_GrONumer = " & _Grupa_Startowa & ") ")
 
         Dim _Tresc As String = ""
-        For Each Wiersz As DataRow In _ParentGroups
+        For Each Wiersz As DataRow In _Towary_Grupy
             _Tresc = _Tresc & Wiersz("TwG_GIDNumer") & " , "
         Next
         ' After the loop the list always ends with " , ", so -999 closes it; with no matching rows
@@ -307,14 +307,14 @@ Public Class Form3 : Inherits JK_Bibliotekax_4.Form_Pusta
 
         If _Wynik = Windows.Forms.DialogResult.OK Or _Wynik = Windows.Forms.DialogResult.Yes Then
 
-            Dim _ButtonX As New Button
-            _ButtonX.AccessibleDescription = ""
-            _ButtonX.AccessibleName = _Form4._Wybrany_Towar
+            Dim _SenderButton As New Button
+            _SenderButton.AccessibleDescription = ""
+            _SenderButton.AccessibleName = _Form4._Wybrany_Towar
 
 
             ' A failed add turns the result into Cancel, so the form stays open and _Wybrany_Towar
             ' is left empty.
-            If _Dodaj_Pozycje(_ButtonX, _Form4._Wybrany_Towar_Ilosc, _Form4._Wybrany_Towar_JM) = False Then
+            If _Dodaj_Pozycje(_SenderButton, _Form4._Wybrany_Towar_Ilosc, _Form4._Wybrany_Towar_JM) = False Then
 
                 _Wynik = Windows.Forms.DialogResult.Cancel
                 _Wybrany_Towar = ""

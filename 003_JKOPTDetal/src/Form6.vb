@@ -38,13 +38,13 @@ Public Class Form6
                 ' Any failure here, including an empty result that makes Rows(0) throw, shows
                 ' "domyślna" instead.
                 Label_Cena.Text = Tabela_WykonajPolecenie_ExecuteReader("select DfC_Nazwa from cdn.DefCeny where DfC_DfCId = " & TabelaC.Rows(0).Item("Knt_Ceny"), False, 0).rows(0).item(0)
-            Catch oo As Exception
+            Catch ex As Exception
                 Label_Cena.Text = "domyślna"
             End Try
             ' No payment form, or an ID that matches none, leaves the label blank.
             Try
                 Label_FPL.Text = Tabela_WykonajPolecenie_ExecuteReader("select FPl_Nazwa from cdn.FormyPlatnosci where FPl_FPlId = " & TabelaC.Rows(0).Item("Knt_FplID"), False, 0).rows(0).item(0)
-            Catch oo As Exception
+            Catch ex As Exception
                 Label_FPL.Text = ""
             End Try
             ' Example: 1234567.5 is shown as "1 234 567.50".
@@ -54,27 +54,27 @@ Public Class Form6
 
 
             'Algorytm netto brutto
-            Dim ALGO As Object = TabelaC.Rows(0).Item("Knt_Export")
+            Dim Eksport As Object = TabelaC.Rows(0).Item("Knt_Export")
             ' Only codes 0 to 9 are mapped. Any other value leaves Label_Status empty.
-            If ALGO = 0 Then
+            If Eksport = 0 Then
                 Label_Status.Text = "krajowy"
-            ElseIf ALGO = 1 Then
+            ElseIf Eksport = 1 Then
                 Label_Status.Text = "pozaunijny"
-            ElseIf ALGO = 2 Then
+            ElseIf Eksport = 2 Then
                 Label_Status.Text = "pozaunijny (zwrot VAT)"
-            ElseIf ALGO = 3 Then
+            ElseIf Eksport = 3 Then
                 Label_Status.Text = "wewnątrzunijny"
-            ElseIf ALGO = 4 Then
+            ElseIf Eksport = 4 Then
                 Label_Status.Text = "wewnątrzunijny trójstronny"
-            ElseIf ALGO = 5 Then
+            ElseIf Eksport = 5 Then
                 Label_Status.Text = "podatnikiem jest nabywca"
-            ElseIf ALGO = 6 Then
+            ElseIf Eksport = 6 Then
                 Label_Status.Text = "poza terytorium kraju"
-            ElseIf ALGO = 7 Then
+            ElseIf Eksport = 7 Then
                 Label_Status.Text = "poza terytorium kraju (stawka np)"
-            ElseIf ALGO = 8 Then
+            ElseIf Eksport = 8 Then
                 Label_Status.Text = "wewnątrzunijny - podatnikiem jest nabywca"
-            ElseIf ALGO = 9 Then
+            ElseIf Eksport = 9 Then
                 Label_Status.Text = "pozaunijny - podatnikiem jest nabywca"
             End If
 

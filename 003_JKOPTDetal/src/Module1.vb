@@ -55,14 +55,14 @@ Module Module1
     ''' only when the operator's level for that action exceeds 1.
     ''' </summary>
     Sub Ustaw_Przyciski_Po_Tryb_Managera()
-        Dim okokok As Boolean = True
+        Dim Mozna_Usuwac_Magazynowane As Boolean = True
         _Tryb_Managera = False
         'stosowanie uprawnien dla towarow
         If _Aktywny_WZ = 1 Then
             If Form1.DGV_Pozycje_WZ1.SelectedRows.Count > 0 Then
-                Form1.Button_Cena_WZ.Enabled = okokok And (Logowanie_ParamT_1 > 1 Or _Tryb_Managera)
-                Form1.Button_Rabat_WZ.Enabled = okokok And (Logowanie_ParamT_2 > 1 Or _Tryb_Managera)
-                Form1.Button_Usun_WZ.Enabled = okokok And (Logowanie_ParamT_3 > 1 Or _Tryb_Managera)
+                Form1.Button_Cena_WZ.Enabled = Mozna_Usuwac_Magazynowane And (Logowanie_ParamT_1 > 1 Or _Tryb_Managera)
+                Form1.Button_Rabat_WZ.Enabled = Mozna_Usuwac_Magazynowane And (Logowanie_ParamT_2 > 1 Or _Tryb_Managera)
+                Form1.Button_Usun_WZ.Enabled = Mozna_Usuwac_Magazynowane And (Logowanie_ParamT_3 > 1 Or _Tryb_Managera)
             Else
                 Form1.Button_Cena_WZ.Enabled = False
                 Form1.Button_Rabat_WZ.Enabled = False
@@ -70,9 +70,9 @@ Module Module1
             End If
         Else
             If Form1.DGV_Pozycje_WZ2.SelectedRows.Count > 0 Then
-                Form1.Button_Cena_WZ.Enabled = okokok And (Logowanie_ParamT_1 > 1 Or _Tryb_Managera)
-                Form1.Button_Rabat_WZ.Enabled = okokok And (Logowanie_ParamT_2 > 1 Or _Tryb_Managera)
-                Form1.Button_Usun_WZ.Enabled = okokok And (Logowanie_ParamT_3 > 1 Or _Tryb_Managera)
+                Form1.Button_Cena_WZ.Enabled = Mozna_Usuwac_Magazynowane And (Logowanie_ParamT_1 > 1 Or _Tryb_Managera)
+                Form1.Button_Rabat_WZ.Enabled = Mozna_Usuwac_Magazynowane And (Logowanie_ParamT_2 > 1 Or _Tryb_Managera)
+                Form1.Button_Usun_WZ.Enabled = Mozna_Usuwac_Magazynowane And (Logowanie_ParamT_3 > 1 Or _Tryb_Managera)
             Else
                 Form1.Button_Cena_WZ.Enabled = False
                 Form1.Button_Rabat_WZ.Enabled = False
@@ -157,7 +157,7 @@ Module Module1
     ''' </summary>
     Public Function _Dodaj_Pozycje(ByVal sender As System.Windows.Forms.Button, ByVal _Ilosc As Double, ByVal _JM As String) As Boolean
         _Dodaj_Pozycje = True
-        Dim trtr As Data.DataTable
+        Dim Dt_Dostepne As Data.DataTable
         ' Document 1 checks stock in _Magazyn_ID, and document 2 in _Magazyn2_ID.
         If _Aktywny_WZ = 1 Then
             If Mid(sender.AccessibleDescription, 1, 3) = "#G_" Then
@@ -167,13 +167,13 @@ Module Module1
                     ' This sets the shared _Rows_TWR that Dodaj_Pozycje_WZ1 and
                     ' Oblicz_Wydawana_Ilosc read. A code with no match fails at the (0) index.
                     _Rows_TWR = _Towary.Select("  (Twr_Kod = '" & Form3._Wybrany_Towar & "')")
-                    trtr = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
+                    Dt_Dostepne = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
                     ' An empty result from the availability function is treated as no stock.
-                    If trtr.Rows.Count > 0 Then
+                    If Dt_Dostepne.Rows.Count > 0 Then
                         ' Stock rule: what the warehouse has must cover everything already on both
                         ' documents plus one more unit, whatever _Ilosc is. With 5 available and 4
                         ' already listed, 5 >= 5 allows the add; with 5 listed it is refused.
-                        If trtr.Rows(0).Item("Dostepne") >= Oblicz_Wydawana_Ilosc(_Rows_TWR(0).Item("twr_twrId")) + 1 Then
+                        If Dt_Dostepne.Rows(0).Item("Dostepne") >= Oblicz_Wydawana_Ilosc(_Rows_TWR(0).Item("twr_twrId")) + 1 Then
                             ' A blank _JM falls back to the goods' own unit.
                             Dodaj_Pozycje_WZ1(_Ilosc, IIf(_JM.Trim = "", _Rows_TWR(0).Item("twr_JM"), _JM))
                         Else
@@ -187,9 +187,9 @@ Module Module1
                 End If
             Else
                 _Rows_TWR = _Towary.Select("  (Twr_Kod = '" & sender.AccessibleName & "')")
-                trtr = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
-                If trtr.Rows.Count > 0 Then
-                    If trtr.Rows(0).Item("Dostepne") >= Oblicz_Wydawana_Ilosc(_Rows_TWR(0).Item("twr_twrId")) + 1 Then
+                Dt_Dostepne = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
+                If Dt_Dostepne.Rows.Count > 0 Then
+                    If Dt_Dostepne.Rows(0).Item("Dostepne") >= Oblicz_Wydawana_Ilosc(_Rows_TWR(0).Item("twr_twrId")) + 1 Then
                         Dodaj_Pozycje_WZ1(_Ilosc, IIf(_JM.Trim = "", _Rows_TWR(0).Item("twr_JM"), _JM))
                     Else
                         JK_Komunikat(_Tlo._Bez, _Ikona._Informacja, "", "|Dla towaru " & IIf(_Pokazuj_Kod_Ean = 1, _Rows_TWR(0).Item("Twr_Kod"), _Rows_TWR(0).Item("Twr_Ean")) & "||brakuje towaru na magazynie!",,,, _Button_Ikona.OK,,, DialogResult.OK)
@@ -207,9 +207,9 @@ Module Module1
                 Form3._Grupa_Startowa = Mid(sender.AccessibleDescription, 4)
                 If Form3.ShowDialog = Windows.Forms.DialogResult.OK Then
                     _Rows_TWR = _Towary.Select("  (Twr_Kod = '" & Form3._Wybrany_Towar & "')")
-                    trtr = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn2_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
-                    If trtr.Rows.Count > 0 Then
-                        If trtr.Rows(0).Item("Dostepne") >= Oblicz_Wydawana_Ilosc(_Rows_TWR(0).Item("twr_twrId")) + 1 Then
+                    Dt_Dostepne = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn2_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
+                    If Dt_Dostepne.Rows.Count > 0 Then
+                        If Dt_Dostepne.Rows(0).Item("Dostepne") >= Oblicz_Wydawana_Ilosc(_Rows_TWR(0).Item("twr_twrId")) + 1 Then
                             Dodaj_Pozycje_WZ2(_Ilosc, IIf(_JM.Trim = "", _Rows_TWR(0).Item("twr_JM"), _JM))
                         Else
                             JK_Komunikat(_Tlo._Bez, _Ikona._Informacja, "", "|Dla towaru " & IIf(_Pokazuj_Kod_Ean = 1, _Rows_TWR(0).Item("Twr_Kod"), _Rows_TWR(0).Item("Twr_Ean")) & "||brakuje towaru na magazynie!",,,, _Button_Ikona.OK,,, DialogResult.OK)
@@ -222,9 +222,9 @@ Module Module1
                 End If
             Else
                 _Rows_TWR = _Towary.Select("  (Twr_Kod = '" & sender.AccessibleName & "')")
-                trtr = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn2_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
-                If trtr.Rows.Count > 0 Then
-                    If trtr.Rows(0).Item("Dostepne") >= Oblicz_Wydawana_Ilosc(_Rows_TWR(0).Item("twr_twrId")) + 1 Then
+                Dt_Dostepne = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn2_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
+                If Dt_Dostepne.Rows.Count > 0 Then
+                    If Dt_Dostepne.Rows(0).Item("Dostepne") >= Oblicz_Wydawana_Ilosc(_Rows_TWR(0).Item("twr_twrId")) + 1 Then
                         Dodaj_Pozycje_WZ2(_Ilosc, IIf(_JM.Trim = "", _Rows_TWR(0).Item("twr_JM"), _JM))
                     Else
                         JK_Komunikat(_Tlo._Bez, _Ikona._Informacja, "", "|Dla towaru " & IIf(_Pokazuj_Kod_Ean = 1, _Rows_TWR(0).Item("Twr_Kod"), _Rows_TWR(0).Item("Twr_Ean")) & "||brakuje towaru na magazynie!",,,, _Button_Ikona.OK,,, DialogResult.OK)
@@ -248,11 +248,11 @@ Module Module1
     ''' counted. The search box is cleared only when the item is added.
     ''' </summary>
     Sub Dodaj_Pozycje1(ByVal _Rows_TWR As DataRow(), ByVal _Ilosc As Double, ByVal _JM As String)
-        Dim trtr As Data.DataTable
+        Dim Dt_Dostepne As Data.DataTable
         If _Aktywny_WZ = 1 Then
-            trtr = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
-            If trtr.Rows.Count > 0 Then
-                If trtr.Rows(0).Item("Dostepne") >= 1 Then
+            Dt_Dostepne = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
+            If Dt_Dostepne.Rows.Count > 0 Then
+                If Dt_Dostepne.Rows(0).Item("Dostepne") >= 1 Then
                     Dodaj_Pozycje_WZ1(_Ilosc, _JM)
                     Form1.TextBox_Szukaj.Text = ""
                 Else
@@ -265,9 +265,9 @@ Module Module1
 
 
         Else
-            trtr = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn2_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
-            If trtr.Rows.Count > 0 Then
-                If trtr.Rows(0).Item("Dostepne") >= 1 Then
+            Dt_Dostepne = Tabela_Select("Dostepne", "dbo.JK_Dostepne_MAG_TWR(getdate()," & _Magazyn2_ID & "," & _Rows_TWR(0).Item("twr_twrId") & ")")
+            If Dt_Dostepne.Rows.Count > 0 Then
+                If Dt_Dostepne.Rows(0).Item("Dostepne") >= 1 Then
                     Dodaj_Pozycje_WZ2(_Ilosc, _JM)
                     Form1.TextBox_Szukaj.Text = ""
                 Else
@@ -309,15 +309,15 @@ Module Module1
     ''' Total quantity of one goods item across both documents, used by the stock check.
     ''' </summary>
     Function Oblicz_Wydawana_Ilosc(ByVal _TwrID As Integer) As Double
-        Dim _Dostepne_GR1 As Double = 0
+        Dim _Ilosc_WZ1 As Double = 0
         For Each Wiersz As DataGridViewRow In Form1.DGV_Pozycje_WZ1.Rows
-            If Wiersz.Cells("DGV_Pozycje_WZ1_id").Value = _TwrID Then _Dostepne_GR1 += Wiersz.Cells("DGV_Pozycje_WZ1_Ilosc").Value
+            If Wiersz.Cells("DGV_Pozycje_WZ1_id").Value = _TwrID Then _Ilosc_WZ1 += Wiersz.Cells("DGV_Pozycje_WZ1_Ilosc").Value
         Next
-        Dim _Dostepne_GR2 As Double = 0
+        Dim _Ilosc_WZ2 As Double = 0
         For Each Wiersz As DataGridViewRow In Form1.DGV_Pozycje_WZ2.Rows
-            If Wiersz.Cells("DGV_Pozycje_WZ2_id").Value = _TwrID Then _Dostepne_GR2 += Wiersz.Cells("DGV_Pozycje_WZ2_Ilosc").Value
+            If Wiersz.Cells("DGV_Pozycje_WZ2_id").Value = _TwrID Then _Ilosc_WZ2 += Wiersz.Cells("DGV_Pozycje_WZ2_Ilosc").Value
         Next
-        Return _Dostepne_GR1 + _Dostepne_GR2
+        Return _Ilosc_WZ1 + _Ilosc_WZ2
 
 
     End Function
