@@ -310,9 +310,7 @@ Module Module_OPT
             JK_OPT_Nieokreslony = JK_OPT_Sesja_Nieokreslony.CreateObject("CDN.Kontrahenci").Item("Knt_Kod='!NIEOKREŚLONY!'")
         End If
 
-        Dim _Temp As Object = Type.GetType("CDNHeal.Kontrahent")
-
-        _Temp = JK_OPT_Nieokreslony
+        Dim _Temp As Object = JK_OPT_Nieokreslony
         _Temp.NipE = _NIP.Replace(" ", "").Replace("-", "").Trim
         ' The name is split into 50-character parts: a 120-character name fills parts 1-50, 51-100
         ' and 101-120, and anything past 150 characters is dropped.
@@ -343,7 +341,7 @@ Module Module_OPT
                                      ByVal _KodPocztowy As String, ByVal _Miasto As String, ByVal _Ulica As String)
 
 
-        Dim _Temp As CDNHeal.Kontrahent = Type.GetType("CDNHeal.Kontrahent")
+        Dim _Temp As CDNHeal.Kontrahent
         If _czy_Nieokreslony Then
             Form_Status_Dodaj_Opis("#PUżyję kontrahenta: !NIEOKREŚLONY!")
             _Temp = JK_OPT_Uzyj_KNT_Nieokreslony(_czy_Dodatkowe, _Dodatkowe, _NIP, _Nazwa, _KodPocztowy, _Miasto, _Ulica)
@@ -429,9 +427,8 @@ Module Module_OPT
 
             End If
 
-            Dim Podmiot As CDNHeal.Kontrahent = New CDNHeal.KontrahentClass
             ' The customer ID is read from the first entry of the label's Tag.
-            Podmiot = JK_OPT_Sesja.CreateObject("CDN.Kontrahenci").Item("Knt_kntid= " & Form1.Label_KNT_Nazwa.Tag(0))
+            Dim Podmiot As CDNHeal.Kontrahent = JK_OPT_Sesja.CreateObject("CDN.Kontrahenci").Item("Knt_kntid= " & Form1.Label_KNT_Nazwa.Tag(0))
             WZ.Rodzaj = 306000
             WZ.TypDokumentu = 306
 
@@ -539,7 +536,7 @@ Module Module_OPT
 
     Public Function Drukuj(ByVal pom_rDokument_ID As Integer, ByVal _Czy_WZ_Plac As Boolean, ByVal _Czy_Faktura As Boolean, ByVal _Czy_Gotowka As Boolean)
 
-        Dim replaceList As String() = {"0", "1011"}
+        Dim _Wydruk_Typ_ID As String()
         Dim Pom_Txt As String = ""
 
 
@@ -554,7 +551,7 @@ Module Module_OPT
 
         ' The registry value is "type#id", e.g. "0#1011". A value with no "#" makes the lookup of
         ' the second part fail inside the Try below, where it is logged.
-        replaceList = Pom_Txt.Trim.Split("#")
+        _Wydruk_Typ_ID = Pom_Txt.Trim.Split("#")
 
         OptimaParams.Add(New String() {"CDN_APLIKACJA", My.Application.Info.AssemblyName & " ver. " & JK_Bibliotekax_4.Module_JK_Licencja._Licencja_Wersja & " " & My.Application.Info.Version.ToString})
         OptimaParams.Add(New Object() {"CDN_DATANAWYDRUKU", Now})
@@ -582,7 +579,7 @@ Module Module_OPT
 
             ' The first part equal to "0" selects True for the second argument. The document ID
             ' goes both into the filter and into IDENTYFIKATOR.
-            _czy_OK = JK_Wydruk_Opt.JK_DrukujOPT_Module.JK_OPT_Drukuj(JK_OPT_Sesja, IIf(replaceList(0) = "0", True, False), replaceList(1), "TrN_TrNID=" & pom_rDokument_ID, OptimaParams)
+            _czy_OK = JK_Wydruk_Opt.JK_DrukujOPT_Module.JK_OPT_Drukuj(JK_OPT_Sesja, _Wydruk_Typ_ID(0) = "0", _Wydruk_Typ_ID(1), "TrN_TrNID=" & pom_rDokument_ID, OptimaParams)
 
         Catch ex As Exception
             If IsNothing(ex.InnerException) = False Then
