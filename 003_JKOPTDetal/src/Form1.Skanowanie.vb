@@ -56,7 +56,7 @@ Partial Public Class Form1
                         If _Przyciski_Szybkie_Kody_Zawartosc = "F" Or _Przyciski_Szybkie_Kody_Zawartosc = "TF" Then
                             ' "D" puts the text below the picture, and any other value puts it
                             ' beside the picture.
-                            _Button.TextImageRelation = CInt(IIf(_Przyciski_Szybkie_Kody_Polozenie_Tekstu = "D", TextImageRelation.ImageAboveText, TextImageRelation.ImageBeforeText))
+                            _Button.TextImageRelation = IIf(_Przyciski_Szybkie_Kody_Polozenie_Tekstu = "D", TextImageRelation.ImageAboveText, TextImageRelation.ImageBeforeText)
 
                             If Not IsDBNull(_View(0)("DAB_Wartosc")) Then
                                 Dim imageAsByteArray As Byte() = CType(_View(0)("DAB_Wartosc"), Byte())
@@ -83,7 +83,7 @@ Partial Public Class Form1
                         If _Przyciski_Szybkie_Kody_Zawartosc = "T" Or _Przyciski_Szybkie_Kody_Zawartosc = "TF" Then _Button.Text = _View(0)("Twr_kod")
 
                         If _Przyciski_Szybkie_Kody_Zawartosc = "F" Or _Przyciski_Szybkie_Kody_Zawartosc = "TF" Then
-                            _Button.TextImageRelation = CInt(IIf(_Przyciski_Szybkie_Kody_Polozenie_Tekstu = "D", TextImageRelation.ImageAboveText, TextImageRelation.ImageBeforeText))
+                            _Button.TextImageRelation = IIf(_Przyciski_Szybkie_Kody_Polozenie_Tekstu = "D", TextImageRelation.ImageAboveText, TextImageRelation.ImageBeforeText)
 
                             If Not IsDBNull(_View(0)("foto")) Then
                                 Dim imageAsByteArray As Byte() = CType(_View(0)("foto"), Byte())

@@ -64,8 +64,8 @@ Public Class Form_Zaplac
         ComboBox_FPL1.Enabled = Label_DoZaplaty.Text.Replace(".", ",") > NumericUpDown_Gotowka.Value
         ' Change = cash + method 1 + method 2 - due. For example, 60 + 30 + 0 - 100 gives -10,00
         ' and keeps confirm disabled until the sum reaches the due amount.
-        Label_Reszta.Text = Format(CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))), "######0.00")
-        Button_Zapisz.Enabled = CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))) >= 0
+        Label_Reszta.Text = Format(NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")), "######0.00")
+        Button_Zapisz.Enabled = NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")) >= 0
     End Sub
 
     Private Sub ComboBox_FPL1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_FPL1.SelectedIndexChanged
@@ -81,8 +81,8 @@ Public Class Form_Zaplac
             ' 60 gives 40.
             NumericUpDown_Fpl1.Value = IIf(CDbl(Label_DoZaplaty.Text.Replace(".", ",")) - NumericUpDown_Gotowka.Value < 0, 0, CDbl(Label_DoZaplaty.Text.Replace(".", ",")) - NumericUpDown_Gotowka.Value)
         End If
-        Label_Reszta.Text = Format(CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))), "######0.00")
-        Button_Zapisz.Enabled = CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))) >= 0
+        Label_Reszta.Text = Format(NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")), "######0.00")
+        Button_Zapisz.Enabled = NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")) >= 0
     End Sub
 
     Private Sub ComboBox_FPL2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_FPL2.SelectedIndexChanged
@@ -93,20 +93,20 @@ Public Class Form_Zaplac
             ' This prefills the remainder after cash and method 1, never below 0.
             NumericUpDown_Fpl2.Value = IIf(CDbl(Label_DoZaplaty.Text.Replace(".", ",")) - NumericUpDown_Gotowka.Value - NumericUpDown_Fpl1.Value < 0, 0, CDbl(Label_DoZaplaty.Text.Replace(".", ",")) - NumericUpDown_Gotowka.Value - NumericUpDown_Fpl1.Value)
         End If
-        Label_Reszta.Text = Format(CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))), "######0.00")
-        Button_Zapisz.Enabled = CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))) >= 0
+        Label_Reszta.Text = Format(NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")), "######0.00")
+        Button_Zapisz.Enabled = NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")) >= 0
     End Sub
 
     Private Sub NumericUpDown_Fpl1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_Fpl1.ValueChanged
         ' The second method opens only while cash plus method 1 is still below the amount due.
         ComboBox_FPL2.Enabled = Label_DoZaplaty.Text.Replace(".", ",") > (NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value)
-        Label_Reszta.Text = Format(CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))), "######0.00")
-        Button_Zapisz.Enabled = CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))) >= 0
+        Label_Reszta.Text = Format(NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")), "######0.00")
+        Button_Zapisz.Enabled = NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")) >= 0
     End Sub
 
     Private Sub NumericUpDown_Fpl2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_Fpl2.ValueChanged
-        Label_Reszta.Text = Format(CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))), "######0.00")
-        Button_Zapisz.Enabled = CDbl(CDec(NumericUpDown_Gotowka.Value) + CDec(NumericUpDown_Fpl1.Value) + CDec(NumericUpDown_Fpl2.Value) - CDbl(Label_DoZaplaty.Text.Replace(".", ","))) >= 0
+        Label_Reszta.Text = Format(NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")), "######0.00")
+        Button_Zapisz.Enabled = NumericUpDown_Gotowka.Value + NumericUpDown_Fpl1.Value + NumericUpDown_Fpl2.Value - CDbl(Label_DoZaplaty.Text.Replace(".", ",")) >= 0
     End Sub
 
     Private Sub Button_KNT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_KNT.Click
@@ -133,7 +133,7 @@ Public Class Form_Zaplac
 
             ' The price question is asked only when either item grid already has rows.
             If Form1.DGV_Pozycje_WZ1.RowCount > 0 Or Form1.DGV_Pozycje_WZ2.RowCount > 0 Then
-                If JK_Komunikat(3, 2, "", "||Czy przeliczyć wartości po zmianie Kontrahenta?", "Tak, przelicz", 5, "Nie, pozostaw bez zmian", 5, True, -1, Windows.Forms.DialogResult.OK) = Windows.Forms.DialogResult.OK Then
+                If JK_Komunikat(_Tlo.Zolte, _Ikona.Pytanie, "", "||Czy przeliczyć wartości po zmianie Kontrahenta?", "Tak, przelicz", _Button_Ikona.Boczna_zielona_OK, "Nie, pozostaw bez zmian", _Button_Ikona.Boczna_zielona_OK, True, -1, Windows.Forms.DialogResult.OK) = Windows.Forms.DialogResult.OK Then
                     MsgBox("Przeliczenie cen")
                 Else
                     MsgBox("BEZ przeliczenia cen")
