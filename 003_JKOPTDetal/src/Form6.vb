@@ -12,7 +12,7 @@ Public Class Form6
     Private Sub Form6_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is set in the designer, so these keys reach the form even while a child
         ' control has focus.
-        If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
             Me.Close()
         End If
 
