@@ -38,10 +38,9 @@ namespace RDPFileLib
 
         public String TestDVC(String request)
         {
-            Byte[] data1 = Encoding.Unicode.GetBytes(request);
-            Byte[] rez1 = DvcCommunication.VirtualChannelSendCommand(data1, false);
-            String response1 = Encoding.Unicode.GetString(rez1);
-            return response1;
+            Byte[] data = Encoding.Unicode.GetBytes(request);
+            Byte[] resp = DvcCommunication.VirtualChannelSendCommand(data, false);
+            return Encoding.Unicode.GetString(resp);
         }
 
         /// <summary>
