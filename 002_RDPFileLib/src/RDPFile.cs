@@ -120,10 +120,10 @@ namespace RDPFileLib
 			using (FileStream fs = File.Open(LocalFile, FileMode.Open, FileAccess.Read, FileShare.Read))
 			{
 				long filesize = fs.Length;
-				string res = SendCommand(FileCommand.rdpsavefile, RemoteClientFileName + ";" + filesize);
+				string resp = SendCommand(FileCommand.rdpsavefile, RemoteClientFileName + ";" + filesize);
 
 				bool withcheck = false;
-				if ("rdpsavefile2ok" == res.Split('|')[0])
+				if ("rdpsavefile2ok" == resp.Split('|')[0])
 				{
 					withcheck = true;
 				}
@@ -141,10 +141,10 @@ namespace RDPFileLib
 			using (FileStream fs = File.Open(LocalFile, FileMode.Open, FileAccess.Read, FileShare.Read))
 			{
 				long filesize = fs.Length;
-				string res = SendCommand(FileCommand.rdpsavefile, ";" + filesize);
-				RemoteClientFileName = (res.Split('|')[1]);
+				string resp = SendCommand(FileCommand.rdpsavefile, ";" + filesize);
+				RemoteClientFileName = resp.Split('|')[1];
 				bool withcheck = false;
-				if ("rdpsavefile2ok" == res.Split('|')[0])
+				if ("rdpsavefile2ok" == resp.Split('|')[0])
 				{
 					withcheck = true;
 				}
@@ -249,9 +249,9 @@ namespace RDPFileLib
 		{
 			FileProperties fp = GetFileProperties(RemoteClientFileName);
 
-			string res = SendCommand(FileCommand.uploadfile, RemoteClientFileName);
+			string resp = SendCommand(FileCommand.uploadfile, RemoteClientFileName);
 
-			if (res.Split('|')[0] == "uploadfileok")
+			if (resp.Split('|')[0] == "uploadfileok")
 			{
 				using (FileStream fs = File.Open(LocalFile, FileMode.OpenOrCreate, FileAccess.Write))
 				{
@@ -263,15 +263,15 @@ namespace RDPFileLib
 
         public bool FileExist(string RemoteClientFileName)
         {
-            string res = SendCommand(FileCommand.fileexist, RemoteClientFileName);
+            string resp = SendCommand(FileCommand.fileexist, RemoteClientFileName);
 
-            string[] ress = res.Split('|');
+            string[] res = resp.Split('|');
 
-            if (ress[0] != FileCommand.fileexist.ToString())
-                throw new ApplicationException(res);
+            if (res[0] != FileCommand.fileexist.ToString())
+                throw new ApplicationException(resp);
 
             // Any non-zero value in the second field counts as existing.
-            return int.Parse(ress[1]) != 0;
+            return int.Parse(res[1]) != 0;
         }
 
         public bool DirectoryExist(string RemoteClientDirectoryFullPath)
