@@ -100,7 +100,7 @@ namespace RDPFileLib
             if (res[0] != "gettemppath")
                 throw new ApplicationException(resp);
 
-            return resp.Split('|')[1];
+            return res[1];
         }
 
        public void DeleteFile(string remoteClientFileName)
@@ -1032,11 +1032,11 @@ namespace RDPFileLib
             string[] res = resp.Split('|');
             if ("cdcDomesticTransferok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
             else
             {
-                RemoteClientFileName = (resp.Split('|')[1]);
+                RemoteClientFileName = res[1];
             }
 
         }
@@ -1047,11 +1047,11 @@ namespace RDPFileLib
             string[] res = resp.Split('|');
             if ("cdcForeignTransferok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
             else
             {
-                RemoteClientFileName = (resp.Split('|')[1]);
+                RemoteClientFileName = res[1];
             }
 
         }
@@ -1062,11 +1062,11 @@ namespace RDPFileLib
             string[] res = resp.Split('|');
             if ("cdcSEPATransferok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
             else
             {
-                RemoteClientFileName = (resp.Split('|')[1]);
+                RemoteClientFileName = res[1];
             }
 
         }
@@ -1078,11 +1078,11 @@ namespace RDPFileLib
             string[] res = resp.Split('|');
             if ("cdcGetPaymentStatusReportok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
             else
             {
-                RemoteClientFileName = (resp.Split('|')[1]);
+                RemoteClientFileName = res[1];
             }
 
         }
@@ -1092,11 +1092,11 @@ namespace RDPFileLib
             string[] res = resp.Split('|');
             if ("cdcGetStatementok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
             else
             {
-                RemoteClientFileName = (resp.Split('|')[1]);
+                RemoteClientFileName = res[1];
             }
 
         }
@@ -1106,11 +1106,11 @@ namespace RDPFileLib
             string[] res = resp.Split('|');
             if ("cdcGetAccountReportok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
             else
             {
-                RemoteClientFileName = (resp.Split('|')[1]);
+                RemoteClientFileName = res[1];
             }
 
         }
@@ -1121,11 +1121,11 @@ namespace RDPFileLib
             string[] res = resp.Split('|');
             if ("cdcGetAccountBalanceok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
             else
             {
-                RemoteClientFileName = (resp.Split('|')[1]);
+                RemoteClientFileName = res[1];
             }
 
         }
@@ -1150,10 +1150,8 @@ namespace RDPFileLib
 
             if ("safstoragecheckstatusok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
-
-            res = resp.Split('|');
 
             string remoteClientFileName = res[1];
 
@@ -1237,10 +1235,8 @@ namespace RDPFileLib
             
             if (FileCommand.safstorageuploadfiles + "ok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
-
-            res = resp.Split('|');
 
             string remoteClientFileName = res[1];
 
@@ -1332,10 +1328,8 @@ namespace RDPFileLib
 
             if (FileCommand.safstoragepreparemetadata + "ok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
-
-            res = resp.Split('|');
 
             string remoteClientFileName = res[1];
 
@@ -1435,11 +1429,9 @@ namespace RDPFileLib
 
             if (FileCommand.safstoragepreparemetadatafromcontent + "ok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
 
-
-            res = resp.Split('|');
 
             string remoteClientFileName = res[1];
 
@@ -1498,10 +1490,8 @@ namespace RDPFileLib
 
             if (FileCommand.safstorageuploadsignedfiles + "ok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
-
-            res = resp.Split('|');
 
             string remoteClientFileName = res[1];
 
@@ -1540,10 +1530,8 @@ namespace RDPFileLib
 
             if (FileCommand.getfiles + "ok" != res[0])
             {
-                throw new Exception(resp.Split('|')[0]);
+                throw new Exception(res[0]);
             }
-
-            res = resp.Split('|');
 
             string remoteClientFileName = res[1];
 
@@ -1602,11 +1590,11 @@ namespace RDPFileLib
 
 			if (respOk != respSplit[0])
 			{
-				throw new Exception(resp.Split('|')[0]);
+				throw new Exception(respSplit[0]);
 			}
 
 
-			var statusVat = resp.Split('|')[1];
+			var statusVat = respSplit[1];
 
 			return int.Parse(statusVat);
 		}
