@@ -853,9 +853,7 @@ namespace RDPFileLib
             }
 
 
-            var destFile = res[1];
-
-            fileName = destFile;
+            fileName = res[1];
 
             return true;
         }
@@ -1136,7 +1134,7 @@ namespace RDPFileLib
         /// </summary>
         public void SAFStorage(string JPKWebServiceAddress, string jpkPath)
         {
-            var resp = SendCommand(FileCommand.safstorage, JPKWebServiceAddress + ";" + jpkPath);
+            SendCommand(FileCommand.safstorage, JPKWebServiceAddress + ";" + jpkPath);
         }
 
         /// <summary>
@@ -1176,13 +1174,13 @@ namespace RDPFileLib
 
         public void SAFStorageSetProxyUser(string userName, string password)
         {
-            var resp = SendCommand(FileCommand.safstorageproxyuser, userName + ";" + password);
+            SendCommand(FileCommand.safstorageproxyuser, userName + ";" + password);
         }
 
 
         public void SAFStorageSetProxyServerSettings(string address, string port)
         {
-            var resp = SendCommand(FileCommand.safstorageproxyserversettings, address + ";" + port);
+            SendCommand(FileCommand.safstorageproxyserversettings, address + ";" + port);
         }
 
         public void SAFStorageSetRememberCertificate(bool remember)
@@ -1191,7 +1189,7 @@ namespace RDPFileLib
             if (remember == true)
                 rem = "1";
 
-            var resp = SendCommand(FileCommand.safstoragesetremembercertificate, rem);
+            SendCommand(FileCommand.safstoragesetremembercertificate, rem);
         }
 
         /// <summary>
