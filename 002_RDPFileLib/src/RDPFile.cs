@@ -195,7 +195,7 @@ namespace RDPFileLib
 			{
 				string fileName = res[1];
 
-				string destPath = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Guid.NewGuid() + ".tmp");
+				string destPath = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".tmp");
 				UploadFileFromRemoteClient(fileName, destPath);
 
 				string st = "";
@@ -292,7 +292,7 @@ namespace RDPFileLib
 
             var res = resp.Split('|');
 
-            if (res[0] != FileCommand.createdirectory.ToString() + "ok")
+            if (res[0] != FileCommand.createdirectory + "ok")
                 throw new ApplicationException(resp);
         }
 
