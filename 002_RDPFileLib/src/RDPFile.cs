@@ -1305,11 +1305,11 @@ namespace RDPFileLib
                                 new XElement("apiVersion", apiVersion),
                                 new XElement("PublicKey", Convert.ToBase64String(PublicKey)));
 
-            string id2 = Guid.NewGuid().ToString(); //Unikalny tymczasowy id
-            string tempPath2 = Path.Combine(Path.GetTempPath(), id2 + ".data"); //Ścieżka pliku z metadanymi
-            string tempRemotePath2 = id2 + ".data"; //Nazwa zdalnego pliku
+            string metadataId = Guid.NewGuid().ToString(); //Unikalny tymczasowy id
+            string metadataPath = Path.Combine(Path.GetTempPath(), metadataId + ".data"); //Ścieżka pliku z metadanymi
+            string metadataRemotePath = metadataId + ".data"; //Nazwa zdalnego pliku
 
-            using (FileStream fs = File.Open(tempPath2, FileMode.OpenOrCreate, FileAccess.Write))
+            using (FileStream fs = File.Open(metadataPath, FileMode.OpenOrCreate, FileAccess.Write))
             {
                 byte[] data = Encoding.Unicode.GetBytes
                                      (info.ToString());
@@ -1318,9 +1318,9 @@ namespace RDPFileLib
                 fs.Close();
             }
 
-            SaveTempFileToRemoteClient(out tempRemotePath2, tempPath2);
+            SaveTempFileToRemoteClient(out metadataRemotePath, metadataPath);
 
-            string resp = SendCommand(FileCommand.safstoragepreparemetadata, tempRemotePath2);
+            string resp = SendCommand(FileCommand.safstoragepreparemetadata, metadataRemotePath);
 
             string[] res = resp.Split('|');
 
@@ -1332,7 +1332,7 @@ namespace RDPFileLib
             string remoteClientFileName = res[1];
 
             ////Odczyt wyniku do zmiennej
-            string destPath = Path.Combine(Path.GetTempPath(), id2 + ".res");
+            string destPath = Path.Combine(Path.GetTempPath(), metadataId + ".res");
             UploadFileFromRemoteClient(remoteClientFileName, destPath);
 
             byte[] resultData;
@@ -1345,10 +1345,10 @@ namespace RDPFileLib
             }
 
 
-            DeleteFile(tempRemotePath2);
+            DeleteFile(metadataRemotePath);
             DeleteFile(remoteClientFileName);
 
-            File.Delete(tempPath2);
+            File.Delete(metadataPath);
             File.Delete(destPath);
 
             foreach (string remoteFile in lstRemoteFiles)
@@ -1406,11 +1406,11 @@ namespace RDPFileLib
                                 new XElement("apiVersion", apiVersion),
                                 new XElement("PublicKey", Convert.ToBase64String(PublicKey)));
 
-            string id2 = Guid.NewGuid().ToString(); //Unikalny tymczasowy id
-            string tempPath2 = Path.Combine(Path.GetTempPath(), id2 + ".data"); //Ścieżka pliku z metadanymi
-            string tempRemotePath2 = id2 + ".data"; //Nazwa zdalnego pliku
+            string metadataId = Guid.NewGuid().ToString(); //Unikalny tymczasowy id
+            string metadataPath = Path.Combine(Path.GetTempPath(), metadataId + ".data"); //Ścieżka pliku z metadanymi
+            string metadataRemotePath = metadataId + ".data"; //Nazwa zdalnego pliku
 
-            using (FileStream fs = File.Open(tempPath2, FileMode.OpenOrCreate, FileAccess.Write))
+            using (FileStream fs = File.Open(metadataPath, FileMode.OpenOrCreate, FileAccess.Write))
             {
                 byte[] data = Encoding.Unicode.GetBytes
                                      (info.ToString());
@@ -1419,9 +1419,9 @@ namespace RDPFileLib
                 fs.Close();
             }
 
-            SaveTempFileToRemoteClient(out tempRemotePath2, tempPath2);
+            SaveTempFileToRemoteClient(out metadataRemotePath, metadataPath);
 
-            string resp = SendCommand(FileCommand.safstoragepreparemetadatafromcontent, tempRemotePath2);
+            string resp = SendCommand(FileCommand.safstoragepreparemetadatafromcontent, metadataRemotePath);
 
             string[] res = resp.Split('|');
 
@@ -1435,7 +1435,7 @@ namespace RDPFileLib
 
 
             ////Odczyt wyniku do zmiennej
-            string destPath = Path.Combine(Path.GetTempPath(), id2 + ".res");
+            string destPath = Path.Combine(Path.GetTempPath(), metadataId + ".res");
             UploadFileFromRemoteClient(remoteClientFileName, destPath);
 
             byte[] resultData;
@@ -1447,10 +1447,10 @@ namespace RDPFileLib
                 fs.Close();
             }
 
-            DeleteFile(tempRemotePath2);
+            DeleteFile(metadataRemotePath);
             DeleteFile(remoteClientFileName);
 
-            File.Delete(tempPath2);
+            File.Delete(metadataPath);
             File.Delete(destPath);
 
             foreach (string remoteFile in lstRemoteFiles)
