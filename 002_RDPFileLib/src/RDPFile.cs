@@ -430,12 +430,12 @@ namespace RDPFileLib
         /// </summary>
         private void SaveFile(FileStream fs, bool withcheck)
         {
-            int chunk_size = RDPFileCommon.CHANNEL_CHUNK_LENGTH - 2;
+            int maxChunkSize = RDPFileCommon.CHANNEL_CHUNK_LENGTH - 2;
 
             int bytessent = 0;
             while (bytessent < fs.Length)
             {
-                int chunksize = chunk_size;
+                int chunksize = maxChunkSize;
                 // Clamps the final piece so the buffer never reaches past the end of the stream.
                 if (fs.Position + chunksize >= fs.Length)
                 {
