@@ -22,9 +22,9 @@ namespace Optima.ERP {
 
         public static ErpType Type {
             get {
-                // Returns a fixed edition rather than reading the type field, so the resource
+                // Returns the fixed edition of the type field, so the resource
                 // manager always starts with Optima resources unless SetResourceManager is called.
-                return ErpType.Optima;
+                return type;
             }
         }
         
