@@ -16,11 +16,9 @@ namespace JK_Wydruk_Opt
         {
             try
             {
-                Dictionary WydrukOpcjeSlownik = new DictionaryClass();
-                WydrukOpcjeSlownik = (Dictionary)JK_OPT_Sesja.CreateObject("CDNLib.Dictionary");
+                Dictionary WydrukOpcjeSlownik = (Dictionary)JK_OPT_Sesja.CreateObject("CDNLib.Dictionary");
 
-                Optima.Common.Logic.Wydruki.WydrFormat _wydr = new Optima.Common.Logic.Wydruki.WydrFormat();
-                _wydr = (Optima.Common.Logic.Wydruki.WydrFormat)JK_OPT_Sesja.CreateObject("CDN.WydrFormat");
+                Optima.Common.Logic.Wydruki.WydrFormat _wydr = (Optima.Common.Logic.Wydruki.WydrFormat)JK_OPT_Sesja.CreateObject("CDN.WydrFormat");
 
                 // The filter text is also used to pick the document object the format is bound to.
                 _wydr.OptimaObjectTypeInfo = ((dynamic)JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag")).Item(_Filtr);
@@ -85,12 +83,10 @@ namespace JK_Wydruk_Opt
         {
             try
             {
-                Dictionary WydrukOpcjeSlownik = new DictionaryClass();
-                WydrukOpcjeSlownik = (Dictionary)JK_OPT_Sesja.CreateObject("CDNLib.Dictionary");
+                Dictionary WydrukOpcjeSlownik = (Dictionary)JK_OPT_Sesja.CreateObject("CDNLib.Dictionary");
 
-                Optima.Common.Logic.Wydruki.WydrFormat _wydr = new Optima.Common.Logic.Wydruki.WydrFormat();
-                _wydr = (Optima.Common.Logic.Wydruki.WydrFormat)JK_OPT_Sesja.CreateObject("CDN.WydrFormat");
-                _wydr.OptimaObjectTypeInfo = ((dynamic)JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag")).Item(_Filtr.ToString());
+                Optima.Common.Logic.Wydruki.WydrFormat _wydr = (Optima.Common.Logic.Wydruki.WydrFormat)JK_OPT_Sesja.CreateObject("CDN.WydrFormat");
+                _wydr.OptimaObjectTypeInfo = ((dynamic)JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag")).Item(_Filtr);
 
                 if (czyWydrukStandardowy)
                 {
